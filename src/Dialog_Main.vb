@@ -23,7 +23,7 @@ Partial Public Class Dialog_Main
     ''' Dialog_Main_Load reads the same keys back, so the key-to-slider pairs must stay identical in
     ''' both methods.
     ''' </summary>
-    Private Sub Dialog_Main_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Dialog_Main_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.PRA1Max = HScrollBar1.Value
         My.Settings.PRA1Min = HScrollBar2.Value
         My.Settings.PRA2Min = HScrollBar3.Value
@@ -47,7 +47,7 @@ Partial Public Class Dialog_Main
 
     End Sub
 
-    Private Sub Dialog_Main_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub Dialog_Main_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' This title stays only when AB2063 is neither "A" nor "B". Otherwise one of the two
         ' blocks further down overwrites it.
         Me.Text = "Berechnungen für die Spalte:    " & Form1.ToolStripStatusLabel14.Text

@@ -6,20 +6,20 @@ Partial Public Class Form1
     ''' read only during grid setup, so later changes do not resize existing columns. MinimumWidth
     ''' rejects values below 2, so each must be at least 2 before setup runs.
     ''' </summary>
-    Private ColWidthKurztext As Integer
-    Private ColWidthBasis As Integer
-    Private ColWidthVA01 As Integer
-    Private ColWidthVA02 As Integer
-    Private ColWidthVA03 As Integer
-    Private ColWidthVA04 As Integer
-    Private ColWidthVA05 As Integer
-    Private ColWidthVA06 As Integer
-    Private ColWidthVA07 As Integer
-    Private ColWidthVA08 As Integer
-    Private ColWidthVA09 As Integer
-    Private ColWidthVA10 As Integer
-    Private ColWidthVA11 As Integer
-    Private ColWidthVA12 As Integer
+    Private ColWidthKurztext As Integer = 220
+    Private ColWidthBasis As Integer = 60
+    Private ColWidthVA01 As Integer = 60
+    Private ColWidthVA02 As Integer = 60
+    Private ColWidthVA03 As Integer = 60
+    Private ColWidthVA04 As Integer = 60
+    Private ColWidthVA05 As Integer = 60
+    Private ColWidthVA06 As Integer = 60
+    Private ColWidthVA07 As Integer = 60
+    Private ColWidthVA08 As Integer = 60
+    Private ColWidthVA09 As Integer = 60
+    Private ColWidthVA10 As Integer = 60
+    Private ColWidthVA11 As Integer = 60
+    Private ColWidthVA12 As Integer = 60
 
     ''' <summary>
     ''' Public Const values are compiled into referencing assemblies. Those assemblies keep the old
@@ -52,7 +52,7 @@ Partial Public Class Form1
     Friend WithEvents ToolStripStatusLabel13 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents Label1 As System.Windows.Forms.Label
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs)
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dialog_Ausgabe.SchreibenREGSET_Jahr(1, LizenzJahr)
         Dialog_Ausgabe.SchreibenREGSET_Jahr(2, Now.ToString("yyyy"))
@@ -493,6 +493,84 @@ Partial Public Class Form1
             .Columns(23).Name = "VA12"
         End With
 
+    End Sub
+
+    ''' <summary>
+    ''' Builds the totals grid above the item grid: the same 24 columns and names as the first grid,
+    ''' all read-only, with the Grid3 colour settings.
+    ''' </summary>
+    Private Sub SetUpDataGridView3()
+        Me.DataGridView3.ColumnCount = 24
+
+        For Each column As DataGridViewColumn In DataGridView3.Columns
+            column.SortMode = DataGridViewColumnSortMode.NotSortable
+        Next
+
+        Me.DataGridView3.RowsDefaultCellStyle.SelectionBackColor = Color.LightPink
+        Me.DataGridView3.RowsDefaultCellStyle.BackColor = SettingsColor.Default.Grid3BackColor
+        Me.DataGridView3.RowsDefaultCellStyle.SelectionForeColor = Color.Black
+
+        With DataGridView3
+            .BackgroundColor = SettingsColor.Default.Grid3BackColor
+            .GridColor = SettingsColor.Default.Grid3GridColor
+            .ColumnHeadersDefaultCellStyle.Font = SettingsFont.Default.Grid1FontPRA1PRA2
+            .ColumnHeadersDefaultCellStyle.ForeColor = SettingsFont.Default.Grid3ColumHeaderFontColor
+            .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
+            .ColumnHeadersDefaultCellStyle.BackColor = SettingsColor.Default.Grid3HeaderColor
+            .RowHeadersVisible = False
+
+            For i As Integer = 0 To 10
+                .Columns(i).Name = DataGridView1.Columns(i).Name
+                .Columns(i).AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
+            Next
+            .Columns(7).AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
+            .Columns(7).Name = "Gesamtsumme"
+            .Columns(7).MinimumWidth = ColWidthKurztext
+            .Columns(10).MinimumWidth = 40
+            .Columns(11).Name = "Basis"
+            .Columns(11).MinimumWidth = ColWidthBasis
+            .Columns(11).DefaultCellStyle.ForeColor = Color.Blue
+            For i As Integer = 12 To 23
+                .Columns(i).Name = DataGridView1.Columns(i).Name
+                .Columns(i).MinimumWidth = ColWidthVA01
+                .Columns(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            Next
+        End With
+
+    End Sub
+
+    Public Sub RowsDataGridView1(ByVal LfdPosNr As Integer, ByVal HG As String, ByVal OG As String, ByVal LG As String, ByVal Pos As String, ByVal Z As String, ByVal W As String, ByVal Kurztext As String, ByVal Menge As String, ByVal EH As String, ByVal BasisPRA1 As String, ByVal BasisPRA2 As String, ByVal BasisEP As String, ByVal BasisPP As String)
+        Throw New NotImplementedException("Issue 3")
+    End Sub
+
+    Public Sub RowsDataGridView1_Pro(ByVal LfdPosNr As Integer, ByVal HG As String, ByVal OG As String, ByVal LG As String, ByVal Pos As String, ByVal Z As String, ByVal W As String, ByVal Kurztext As String, ByVal Menge As String, ByVal EH As String, ByVal BasisPRA1 As String, ByVal BasisPRA2 As String, ByVal BasisEP As String, ByVal BasisPP As String,
+                                     ByVal PRA1VA01 As String, ByVal PRA1VA02 As String, ByVal PRA1VA03 As String, ByVal PRA1VA04 As String, ByVal PRA1VA05 As String, ByVal PRA1VA06 As String, ByVal PRA1VA07 As String, ByVal PRA1VA08 As String, ByVal PRA1VA09 As String, ByVal PRA1VA10 As String, ByVal PRA1VA11 As String, ByVal PRA1VA12 As String,
+                                     ByVal PRA2VA01 As String, ByVal PRA2VA02 As String, ByVal PRA2VA03 As String, ByVal PRA2VA04 As String, ByVal PRA2VA05 As String, ByVal PRA2VA06 As String, ByVal PRA2VA07 As String, ByVal PRA2VA08 As String, ByVal PRA2VA09 As String, ByVal PRA2VA10 As String, ByVal PRA2VA11 As String, ByVal PRA2VA12 As String)
+        Throw New NotImplementedException("Issue 3")
+    End Sub
+
+    Public Sub RowsDataGridView2(ByVal HG As String, ByVal OG As String, ByVal LG As String, ByVal ÜHG As String, ByVal ÜOG As String, ByVal ÜLG As String, ByVal SummeHG As String, ByVal SummeOG As String, ByVal SummeLG As String)
+        Throw New NotImplementedException("Issue 3")
+    End Sub
+
+    Public Sub RowsDataGridView2Summe()
+        Throw New NotImplementedException("Issue 3")
+    End Sub
+
+    Public Sub RowsDataGridView3()
+        Throw New NotImplementedException("Issue 3")
+    End Sub
+
+    Public Sub RowFormatGrid1()
+        Throw New NotImplementedException("Issue 3")
+    End Sub
+
+    Public Sub RowFormatGrid2()
+        Throw New NotImplementedException("Issue 3")
+    End Sub
+
+    Public Sub RowFormatGrid3()
+        Throw New NotImplementedException("Issue 3")
     End Sub
 
 End Class

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form1
   Inherits System.Windows.Forms.Form
 
@@ -783,4 +784,21 @@ Partial Class Form1
 
   End Sub
 
+    Friend WithEvents NeuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ProjektÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpeichernunterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FüllenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PositionenAngleichenEINToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AllePosMitPreiseMarkierenUndSperrenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlleGesperrtenPositionenAufhebenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InhaltToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel11 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
 End Class

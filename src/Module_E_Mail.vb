@@ -30,4 +30,33 @@ Module Module_E_Mail
     Return oSuccess
   End Function
 
+  ''' <summary>
+  ''' The current user's account name.
+  ''' </summary>
+  Public Function AccountsUser() As String
+    Return Environment.UserName
+  End Function
+
+  ''' <summary>
+  ''' The user's mail identity as the account gives it: user name @ domain name.
+  ''' </summary>
+  Public Function EMAILUser() As String
+    Return Environment.UserName & "@" & Environment.UserDomainName
+  End Function
+
+  ''' <summary>
+  ''' Writes the stored REGSET values to a text file in the temp folder and hands its text to the
+  ''' mail program.
+  ''' </summary>
+  Public Sub TextDatei_schreiben_senden()
+    Dim Text As String = ""
+    Using Schluessel As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Dialog_Ausgabe.REGSETSchluessel)
+      For Nr As Integer = 1 To 5
+        Text = Text & Nr & "=" & CStr(Schluessel.GetValue(CStr(Nr), "")) & vbCrLf
+      Next
+    End Using
+    My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_REGSET.txt", Text, False)
+    OpenEmail("software@ing-beispiel.example", "Kalk001", Text)
+  End Sub
+
 End Module

@@ -1,5 +1,17 @@
 Partial Module Module_Projekt_öffnen_A2063_2021
 
+    Dim ZeilenXML As Integer = 0
+    Dim Projektname, Auftraggeber, HG, OG, LG, ULG, ÜHG, ÜOG, ÜLG, ÜULG, SummeHG, SummeOG, SummeLG, GRundtextNR, FolgeposNR As String
+    Dim Pos, Z, W, Kurztext, Menge, EH, BasisPRA1, BasisPRA2, BasisEP, BasisPP As String
+    Dim PRA1VA01, PRA1VA02, PRA1VA03, PRA1VA04, PRA1VA05, PRA1VA06, PRA1VA07, PRA1VA08, PRA1VA09, PRA1VA10, PRA1VA11, PRA1VA12 As String
+    Dim PRA2VA01, PRA2VA02, PRA2VA03, PRA2VA04, PRA2VA05, PRA2VA06, PRA2VA07, PRA2VA08, PRA2VA09, PRA2VA10, PRA2VA11, PRA2VA12 As String
+    Dim EPVA01, EPVA02, EPVA03, EPVA04, EPVA05, EPVA06, EPVA07, EPVA08, EPVA09, EPVA10, EPVA11, EPVA12 As String
+    Dim PPVA01, PPVA02, PPVA03, PPVA04, PPVA05, PPVA06, PPVA07, PPVA08, PPVA09, PPVA10, PPVA11, PPVA12 As String
+
+    Public Sub ProjektA2063_2021(ByVal DateiProjektDClick As String, Optional ByVal FileNameProjekt As String = "")
+        Throw New NotImplementedException("Issue 4")
+    End Sub
+
     ''' <summary>
     ''' Lesen loads the project file at FileNameProjekt and fills Form1 from it, with no return
     ''' value. Gruppe sets where the walk starts: "H" at hg-liste, "O" at og-liste and "L" at

@@ -1,5 +1,9 @@
 Partial Module Module_Projekt_speichern_A2063_2009
 
+    Public Sub Lesen(ByVal FileName As String, ByVal Gruppe As String)
+        Throw New NotImplementedException("Issue 4")
+    End Sub
+
     Dim FileNameExport As String
     Dim Ausschreiber As String
     Dim Auftraggeber As String

@@ -3,6 +3,10 @@ Imports System.IO.Compression
 
 Partial Module Module_Projekt_speichern_A2063_2015
 
+    Public Sub Lesen(ByVal FileName As String, ByVal Gruppe As String)
+        Throw New NotImplementedException("Issue 4")
+    End Sub
+
     Dim FileNameExport, Ausschreiber, Auftraggeber, Preisbasis, LVVersion, Nr0, Planer,
            Nr1, Bieter, BieterNR, Projektname, ÜErgänzungsLV, ÜLB, StVBLB, NrC, ÜHG, ÜOG, ÜLG, StVBLG, NrG, StVBULG1, ULG, ÜULG, NrO, Grundtext,
           GRundtextNR, NrL, FolgeposNR, HG, OG, LG, Pos, Z, W, Kurztext, Menge, EH, Langtext, BasisPRA1, BasisPRA2, BasisEP, BasisPP, SummeHGPRA1, SummeHGPRA2, SummeHG, SummeOGPRA1, SummeOGPRA2, SummeOG, SummeLGPRA1, SummeLGPRA2, SummeLG, SummeLVPRA1, SummeLVPRA2, SummeLV As String

@@ -1,4 +1,8 @@
 Partial Module Module_Projekt_speichern_A2063_2021
+
+    Public Sub Lesen(ByVal FileName As String, ByVal Gruppe As String)
+        Throw New NotImplementedException("Issue 4")
+    End Sub
     Dim LfdPosNr As Integer = 0, FileNameExport As String, FileNameBasis As String = Nothing, Temp_Ordner As String = My.Computer.FileSystem.SpecialDirectories.Temp,
             Ausschreiber, Auftraggeber, Preisbasis, LVVersion, Nr0, Planer, Nr1, Bieter, BieterNR, Projektname As String,
              ÜErgänzungsLV, ÜLB, StVBLB, NrC, ÜHG, ÜOG, ÜLG, StVBLG, NrG, StVBULG1, ULG, ÜULG, NrO As String, Angebotsabgabe As Date,

@@ -1,0 +1,3 @@
+Public Class Dialog_Ausgabedatenvorgabe
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Dialog_Befehlseingabe
+
+End Class
