@@ -539,38 +539,194 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Appends one six-row block for a position: PRA1, PRA2, EP, PP and Anteil (column 10 names
+    ''' them) and a separator row. Column 11 holds the base prices, the variant columns 12 to 23
+    ''' start at "0,00". Every cell gets a string, because the grid code reads Value.ToString.
+    ''' </summary>
     Public Sub RowsDataGridView1(ByVal LfdPosNr As Integer, ByVal HG As String, ByVal OG As String, ByVal LG As String, ByVal Pos As String, ByVal Z As String, ByVal W As String, ByVal Kurztext As String, ByVal Menge As String, ByVal EH As String, ByVal BasisPRA1 As String, ByVal BasisPRA2 As String, ByVal BasisEP As String, ByVal BasisPP As String)
-        Throw New NotImplementedException("Issue 3")
+        Dim Leer(11) As String
+        For i As Integer = 0 To 11
+            Leer(i) = "0,00"
+        Next
+        RowsDataGridView1_Pro(LfdPosNr, HG, OG, LG, Pos, Z, W, Kurztext, Menge, EH, BasisPRA1, BasisPRA2, BasisEP, BasisPP,
+                              Leer(0), Leer(1), Leer(2), Leer(3), Leer(4), Leer(5), Leer(6), Leer(7), Leer(8), Leer(9), Leer(10), Leer(11),
+                              Leer(0), Leer(1), Leer(2), Leer(3), Leer(4), Leer(5), Leer(6), Leer(7), Leer(8), Leer(9), Leer(10), Leer(11))
     End Sub
 
+    ''' <summary>
+    ''' The same block with the PRA1 and PRA2 prices of the twelve variants filled in (a project
+    ''' being opened). EP, PP and Anteil of the variants start at "0,00" and are calculated after
+    ''' loading.
+    ''' </summary>
     Public Sub RowsDataGridView1_Pro(ByVal LfdPosNr As Integer, ByVal HG As String, ByVal OG As String, ByVal LG As String, ByVal Pos As String, ByVal Z As String, ByVal W As String, ByVal Kurztext As String, ByVal Menge As String, ByVal EH As String, ByVal BasisPRA1 As String, ByVal BasisPRA2 As String, ByVal BasisEP As String, ByVal BasisPP As String,
                                      ByVal PRA1VA01 As String, ByVal PRA1VA02 As String, ByVal PRA1VA03 As String, ByVal PRA1VA04 As String, ByVal PRA1VA05 As String, ByVal PRA1VA06 As String, ByVal PRA1VA07 As String, ByVal PRA1VA08 As String, ByVal PRA1VA09 As String, ByVal PRA1VA10 As String, ByVal PRA1VA11 As String, ByVal PRA1VA12 As String,
                                      ByVal PRA2VA01 As String, ByVal PRA2VA02 As String, ByVal PRA2VA03 As String, ByVal PRA2VA04 As String, ByVal PRA2VA05 As String, ByVal PRA2VA06 As String, ByVal PRA2VA07 As String, ByVal PRA2VA08 As String, ByVal PRA2VA09 As String, ByVal PRA2VA10 As String, ByVal PRA2VA11 As String, ByVal PRA2VA12 As String)
-        Throw New NotImplementedException("Issue 3")
+        Dim Bez() As String = {"PRA1", "PRA2", "EP", "PP", "Anteil", ""}
+        Dim Basis() As String = {BasisPRA1, BasisPRA2, BasisEP, BasisPP, "100,00", ""}
+        Dim PRA1() As String = {PRA1VA01, PRA1VA02, PRA1VA03, PRA1VA04, PRA1VA05, PRA1VA06, PRA1VA07, PRA1VA08, PRA1VA09, PRA1VA10, PRA1VA11, PRA1VA12}
+        Dim PRA2() As String = {PRA2VA01, PRA2VA02, PRA2VA03, PRA2VA04, PRA2VA05, PRA2VA06, PRA2VA07, PRA2VA08, PRA2VA09, PRA2VA10, PRA2VA11, PRA2VA12}
+
+        For Zeile As Integer = 0 To 5
+            Dim Row(0 To 23) As String
+            For i As Integer = 0 To 23
+                Row(i) = ""
+            Next
+            If Zeile = 0 Then
+                Row(0) = LfdPosNr.ToString   'Lfd POSNR
+                Row(1) = HG
+                Row(2) = OG
+                Row(3) = LG
+                Row(4) = Pos
+                Row(5) = Z
+                Row(6) = W
+                Row(7) = Kurztext
+                Row(8) = Menge
+                Row(9) = EH
+            End If
+            Row(10) = Bez(Zeile)
+            Row(11) = Basis(Zeile)
+            If Zeile < 5 Then
+                For i As Integer = 0 To 11
+                    Select Case Zeile
+                        Case 0 : Row(12 + i) = PRA1(i)
+                        Case 1 : Row(12 + i) = PRA2(i)
+                        Case Else : Row(12 + i) = "0,00"
+                    End Select
+                Next
+            End If
+            DataGridView1.Rows.Add(NeueZeile(DataGridView1, Row))
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Appends the three rows of one group to the summary grid: the "Summe" row with the group
+    ''' numbers, the heading in column 7 and the base sum, the share row and a blank row. Only
+    ''' the level's own heading and sum are given, the others are empty.
+    ''' </summary>
     Public Sub RowsDataGridView2(ByVal HG As String, ByVal OG As String, ByVal LG As String, ByVal ÜHG As String, ByVal ÜOG As String, ByVal ÜLG As String, ByVal SummeHG As String, ByVal SummeOG As String, ByVal SummeLG As String)
-        Throw New NotImplementedException("Issue 3")
+        GruppeDataGridView2(HG, OG, LG, ÜHG & ÜOG & ÜLG, "Summe", SummeHG & SummeOG & SummeLG)
     End Sub
 
+    ''' <summary>
+    ''' The closing group of the summary grid: the net total of the whole list.
+    ''' </summary>
     Public Sub RowsDataGridView2Summe()
-        Throw New NotImplementedException("Issue 3")
+        GruppeDataGridView2("  ", "  ", "  ", "Gesamtsumme", "Netto", "0,00")
     End Sub
 
+    Private Sub GruppeDataGridView2(ByVal HG As String, ByVal OG As String, ByVal LG As String, ByVal Text As String, ByVal Bez As String, ByVal Summe As String)
+        For Zeile As Integer = 0 To 2
+            Dim Row(0 To 23) As String
+            For i As Integer = 0 To 23
+                Row(i) = If(Zeile < 2 And i > 10, "0,00", "")
+            Next
+            If Zeile = 0 Then
+                Row(1) = HG
+                Row(2) = OG
+                Row(3) = LG
+                Row(7) = Text
+                Row(10) = Bez
+                Row(11) = If(Summe = "", "0,00", Summe)
+            ElseIf Zeile = 1 Then
+                Row(10) = "Anteil"
+                Row(11) = "100,00"
+            End If
+            DataGridView2.Rows.Add(NeueZeile(DataGridView2, Row))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The three total rows: net sum, share of the base in percent and gross (net plus 20 %).
+    ''' </summary>
     Public Sub RowsDataGridView3()
-        Throw New NotImplementedException("Issue 3")
+        Dim Bez() As String = {"Netto", "Anteil", "Brutto"}
+        For Zeile As Integer = 0 To 2
+            Dim Row(0 To 23) As String
+            For i As Integer = 0 To 23
+                Row(i) = If(i > 10, "0,00", "")
+            Next
+            Row(10) = Bez(Zeile)
+            If Zeile = 1 Then Row(11) = "100,00"
+            DataGridView3.Rows.Add(NeueZeile(DataGridView3, Row))
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Fonts and colours of the five value rows of every block, and the separator rows: read-only,
+    ''' in the separator colour and My.Settings.HzwischenPositionen high.
+    ''' </summary>
     Public Sub RowFormatGrid1()
-        Throw New NotImplementedException("Issue 3")
+        For i As Integer = 0 To DataGridView1.Rows.Count - 1
+            With DataGridView1.Rows(i)
+                Select Case i Mod 6
+                    Case 0, 1
+                        .DefaultCellStyle.Font = SettingsFont.Default.Grid1FontPRA1PRA2
+                        .DefaultCellStyle.ForeColor = SettingsFont.Default.Grid1FontPRA1PRA2Color
+                    Case 2
+                        .DefaultCellStyle.Font = SettingsFont.Default.Grid1FontEP
+                        .DefaultCellStyle.ForeColor = SettingsFont.Default.Grid1FontEPColor
+                    Case 3
+                        .DefaultCellStyle.Font = SettingsFont.Default.Grid1FontPP
+                        .DefaultCellStyle.ForeColor = SettingsFont.Default.Grid1FontPPColor
+                    Case 4
+                        .DefaultCellStyle.Font = SettingsFont.Default.Grid1FontAnteil
+                        .DefaultCellStyle.ForeColor = SettingsFont.Default.Grid1FontAnteilColor
+                    Case 5
+                        .ReadOnly = True
+                        .DefaultCellStyle.BackColor = SettingsColor.Default.ZwischenPositionen
+                        .Height = My.Settings.HzwischenPositionen
+                End Select
+            End With
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Fonts and colours of the summary grid: group sums and their shares; the blank rows are
+    ''' read-only, and so are the share rows.
+    ''' </summary>
     Public Sub RowFormatGrid2()
-        Throw New NotImplementedException("Issue 3")
+        For i As Integer = 0 To DataGridView2.Rows.Count - 1
+            With DataGridView2.Rows(i)
+                Select Case i Mod 3
+                    Case 0
+                        .DefaultCellStyle.Font = SettingsFont.Default.Grid2FontGruppensumme
+                        .DefaultCellStyle.ForeColor = SettingsFont.Default.Grid2FontGruppensummeColor
+                    Case 1
+                        .DefaultCellStyle.Font = SettingsFont.Default.Grid2FontAnteilGruppensumme
+                        .DefaultCellStyle.ForeColor = SettingsFont.Default.Grid2FontAnteilGruppensummeColor
+                        .ReadOnly = True
+                    Case 2
+                        .ReadOnly = True
+                End Select
+            End With
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Fonts and colours of the three total rows.
+    ''' </summary>
     Public Sub RowFormatGrid3()
-        Throw New NotImplementedException("Issue 3")
+        With DataGridView3
+            .Rows(0).DefaultCellStyle.Font = SettingsFont.Default.Grid3FontGesamtsumme
+            .Rows(0).DefaultCellStyle.ForeColor = SettingsFont.Default.Grid3FontGesamtsummeColor
+            .Rows(1).DefaultCellStyle.Font = SettingsFont.Default.Grid3FontAnteilGesamtsumme
+            .Rows(1).DefaultCellStyle.ForeColor = SettingsFont.Default.Grid3FontAnteilGesamtsummeColor
+            .Rows(2).DefaultCellStyle.Font = SettingsFont.Default.Grid3FontGesamtsummeBrutto
+            .Rows(2).DefaultCellStyle.ForeColor = SettingsFont.Default.Grid3FontGesamtsummeBruttoColor
+        End With
     End Sub
+
+    ''' <summary>
+    ''' A row of Zelle cells that already hold the values when it is added, so that the events
+    ''' raised by adding it (CellEnter of a new current cell) read filled cells.
+    ''' </summary>
+    Private Function NeueZeile(ByVal Grid As DataGridView, ByVal Werte() As String) As DataGridViewRow
+        Dim Zeile As New DataGridViewRow
+        For Each Wert As String In Werte
+            Zeile.Cells.Add(New Zelle With {.Value = Wert})
+        Next
+        Return Zeile
+    End Function
 
 End Class

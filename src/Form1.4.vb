@@ -112,10 +112,10 @@ Partial Public Class Form1
         ' The temporary files are deleted for good, bypassing the recycle bin. Only error dialogs
         ' are shown.
         If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp" & ".onlv") Then
-            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp" & ".onlv", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp" & ".onlv")
         End If
         If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp" & ".DTN") Then
-            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp" & ".DTN", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp" & ".DTN")
         End If
 
     End Sub

@@ -55,12 +55,9 @@ Module Module_Projekt_öffnen_B2063
         ' Any earlier copy under the fixed temp name is removed first, so the copy below does not
         ' run into an existing file.
         If My.Computer.FileSystem.FileExists(strTempPath & "\" & TempFileName) Then
-            My.Computer.FileSystem.DeleteFile(strTempPath & "\" & TempFileName, _
-            Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
-            Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(strTempPath & "\" & TempFileName)
         End If
-        My.Computer.FileSystem.CopyFile(FileNameProjekt, strTempPath & "\" & TempFileName, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs,
-                                            Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+        My.Computer.FileSystem.CopyFile(FileNameProjekt, strTempPath & "\" & TempFileName, True)
         Dim Line As String
         Dim objReader = New System.IO.StreamReader(FileNameProjekt, enc)
         Do

@@ -158,12 +158,12 @@ Module Module_Import_Basis_A2063_2009
             ' The path built here equals TempFileName in the temp folder. Any earlier copy is
             ' removed permanently, bypassing the recycle bin, so the new copy does not collide
             ' with it.
-            My.Computer.FileSystem.DeleteFile(sTempFeld & "" & "\" & "Kalk_Temp" & "." & "onlv", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(sTempFeld & "" & "\" & "Kalk_Temp" & "." & "onlv")
         End If
 
         ' With UICancelOption.DoNothing, cancelling the copy dialog raises no exception.
         ' Validation and parsing below read FileNameBasis itself, not this copy.
-        My.Computer.FileSystem.CopyFile(FileNameBasis, sTempFeld & "" & "\" & "Kalk_Temp" & "." & "onlv", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+        My.Computer.FileSystem.CopyFile(FileNameBasis, sTempFeld & "" & "\" & "Kalk_Temp" & "." & "onlv", True)
         '*********************************************************************************************************************************
         '*********************************************************************************************************************************
 

@@ -150,10 +150,10 @@ Module Module_Import_Basis_A2063_2015
         If My.Computer.FileSystem.FileExists(Temp & "\" & TempFileName) Then
             ' The copy below does not overwrite. A temp file left by an aborted run has to be
             ' removed first, or the copy would fail or prompt.
-            My.Computer.FileSystem.DeleteFile(Temp & "\" & TempFileName, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(Temp & "\" & TempFileName)
         End If
 
-        My.Computer.FileSystem.CopyFile(FileNameBasis, Temp & "\" & TempFileName, UIOption.OnlyErrorDialogs, UICancelOption.DoNothing)
+        My.Computer.FileSystem.CopyFile(FileNameBasis, Temp & "\" & TempFileName, True)
 
         Dim schema As New Xml.Schema.XmlSchemaSet()
         ' The schema is loaded from the 2015 folder beside the executable. A missing file throws

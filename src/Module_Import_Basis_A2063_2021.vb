@@ -115,9 +115,9 @@ Module Module_Import_Basis_A2063_2021
         ' Remove any leftover copy from an earlier import before copying the new file to the same
         ' fixed name.
         If My.Computer.FileSystem.FileExists(TEMP_Ordner & "\" & TempFileName) Then
-            My.Computer.FileSystem.DeleteFile(TEMP_Ordner & "\" & TempFileName, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(TEMP_Ordner & "\" & TempFileName)
         End If
-        My.Computer.FileSystem.CopyFile(FileNameBasis, TEMP_Ordner & "\" & TempFileName, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+        My.Computer.FileSystem.CopyFile(FileNameBasis, TEMP_Ordner & "\" & TempFileName, True)
 
         Dim schemaSet As New System.Xml.Schema.XmlSchemaSet()
         ' Passing Nothing as the target namespace makes the schema set use the targetNamespace

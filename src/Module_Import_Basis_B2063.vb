@@ -62,12 +62,11 @@ Module Module_Import_Basis_B2063
 
         ' Any earlier temp copy is removed first so the new copy does not clash with it.
         If My.Computer.FileSystem.FileExists(Temp_Ordner & "\" & TempFileName) Then
-            My.Computer.FileSystem.DeleteFile(Temp_Ordner & "\" & TempFileName, UIOption.OnlyErrorDialogs,
-                                              RecycleOption.DeletePermanently) 'Löschen ohne in den Papierkorb zu legen
+            My.Computer.FileSystem.DeleteFile(Temp_Ordner & "\" & TempFileName) 'Löschen ohne in den Papierkorb zu legen
         End If
 
         ' --- Kopie der Datei im Temp-Ordner ablegen: ---
-        My.Computer.FileSystem.CopyFile(FileName, (Temp_Ordner & "\" & TempFileName), UIOption.OnlyErrorDialogs, UICancelOption.DoNothing)
+        My.Computer.FileSystem.CopyFile(FileName, (Temp_Ordner & "\" & TempFileName), True)
 
         Dim Zeile As String
 
