@@ -48,7 +48,7 @@ Module Module_Langtext_A2063
         Dim gliederung_HG_vorhanden = False
         Dim gliederung_OG_vorhanden = False
         Dim xDoc As New XDocument
-        xDoc = XDocument.Load(FileName_Temp)
+        xDoc = OhneNamensraum(FileName_Temp)
 
         ' This is the value of the first matching element, or Nothing if there is none. VB
         ' compares Nothing as "", so an element with empty text also counts as absent.
@@ -76,7 +76,7 @@ Module Module_Langtext_A2063
         Dim Zaehler As Integer = 0
 
         Dim xDoc2 As New XDocument
-        xDoc2 = XDocument.Load(FileName_Temp)
+        xDoc2 = OhneNamensraum(FileName_Temp)
         Select Case Gruppe
             Case "H"
 
@@ -326,5 +326,17 @@ Module Module_Langtext_A2063
         End Select
 
     End Sub
+
+    ''' <summary>
+    ''' Loads the offer with every element name taken out of its namespace, so that the names in
+    ''' this module find the elements of all three A2063 versions (2009, 2015, 2021).
+    ''' </summary>
+    Private Function OhneNamensraum(ByVal Datei As String) As XDocument
+        Dim xDoc As XDocument = XDocument.Load(Datei)
+        For Each Element As XElement In xDoc.Descendants
+            Element.Name = Element.Name.LocalName
+        Next
+        Return xDoc
+    End Function
 
 End Module

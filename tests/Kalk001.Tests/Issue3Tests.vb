@@ -34,4 +34,22 @@ Public Class Issue3Tests
         Assert.Equal("1.080,00", f.DataGridView3.Rows(2).Cells(11).Value)
     End Sub
 
+    <Theory>
+    <InlineData("b2063_basis.DTN", "Humus abtragen")>
+    <InlineData("a2063_2009.onlv", "Humus abtragen 20 cm")>
+    <InlineData("a2063_2015.onlv", "Humus abtragen 20 cm")>
+    <InlineData("a2063_2021.onlv", "Humus abtragen 20 cm")>
+    Public Sub Langtext_DoppelklickAufKurztextZeigtForm4(Datei As String, Kurztext As String)
+        Dim f As Form1 = Laden(Datei)
+        Dim Form4 As Form4 = Kalk001.My.MyProject.Forms.Form4
+        Form4.RichTextBox1.Text = ""
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(7)
+        GetType(Form1).GetMethod("DataGridView1_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(f, {f.DataGridView1, New DataGridViewCellEventArgs(7, 0)})
+
+        Assert.Equal(Kurztext, Form4.TextBox6.Text)
+        Assert.NotEqual("", Form4.RichTextBox1.Text.Trim)
+    End Sub
+
 End Class
