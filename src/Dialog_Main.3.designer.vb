@@ -1266,6 +1266,8 @@ Partial Class Dialog_Main
         '
         'TabControl1
         '
+        ' Sized before the pages are added, as Mono otherwise anchors their buttons to the default size and pushes them out of view.
+        Me.TabControl1.Size = New System.Drawing.Size(899, 343)
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage11)
         Me.TabControl1.Controls.Add(Me.TabPage6)

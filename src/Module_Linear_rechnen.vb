@@ -14,15 +14,15 @@ Module Module_Linear_rechnen
         Dim Zahl1 As Double
         Dim Zahl2 As Double
 
-        Dim TB58 As Integer
-        Dim TB59 As Integer
+        Dim TB58 As Double
+        Dim TB59 As Double
         Dim Zeile2 As Integer
         Dim Spalte As Integer
         Dim RCount As Integer
 
         Spalte = Form1.DataGridView1.CurrentCellAddress.X
         RCount = Form1.DataGridView1.Rows.Count - 1
-        ' Implicit conversion to Integer: a fractional percentage is rounded to a whole number,
+        ' Implicit conversion to Double: the slider moves in tenths of a percent, so 2,4 stays 2,4,
         ' and text that is not a number throws before any row changes.
         TB58 = Dialog_Main.TextBox58.Text
         TB59 = Dialog_Main.TextBox59.Text
@@ -102,8 +102,8 @@ Module Module_Linear_rechnen
             Dim Zahl1 As Double
             Dim Zahl2 As Double
 
-            Dim TB58 As Integer
-            Dim TB59 As Integer
+            Dim TB58 As Double
+            Dim TB59 As Double
             Dim Zeile2 As Integer
             Dim Spalte As Integer
 
@@ -172,8 +172,8 @@ Module Module_Linear_rechnen
             Dim Zahl1 As Double
             Dim Zahl2 As Double
 
-            Dim TB58 As Integer
-            Dim TB59 As Integer
+            Dim TB58 As Double
+            Dim TB59 As Double
             Dim Zeile2 As Integer
             Dim Spalte As Integer
 
@@ -268,8 +268,8 @@ Module Module_Linear_rechnen
         Dim Zahl1 As Double
         Dim Zahl2 As Double
 
-        Dim TB58 As Integer
-        Dim TB59 As Integer
+        Dim TB58 As Double
+        Dim TB59 As Double
         Dim Zeile2 As Integer
         Dim Spalte As Integer
 
@@ -355,8 +355,8 @@ Module Module_Linear_rechnen
         Dim Spalte As Integer
         Dim Position As String
         Dim Zeile12 As String
-        Dim TB58 As Integer
-        Dim TB59 As Integer
+        Dim TB58 As Double
+        Dim TB59 As Double
 
         Dim LabArr0 As Integer
         Dim LabArr1 As Integer
