@@ -48,8 +48,8 @@ Partial Public Class Dialog_Main
     End Sub
 
     Private Sub Dialog_Main_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        ' This title stays only when AB2063 is neither "A" nor "B". Otherwise one of the two
-        ' blocks further down overwrites it.
+        ' This title stays only when AB2063 is neither an A2063 version nor "B". Otherwise one of the
+        ' two blocks further down overwrites it.
         Me.Text = "Berechnungen für die Spalte:    " & Form1.ToolStripStatusLabel14.Text
 
         Me.Location = My.Settings.WindowsLocationMain
@@ -118,11 +118,11 @@ Partial Public Class Dialog_Main
 
         HScrollBar20.Value = My.Settings.GrenzwertVorgabe
 
-        ' TextBox61 = TextBox6 × TextBox60 / 100, using TextBox60's content before the next line
-        ' replaces it. For example, 1.000,00 × 2,50 / 100 gives 25,00.
-        TextBox61.Text = FormatNumber(CDbl(TextBox6.Text) * CDbl(TextBox60.Text) / 100, 2, , , TriState.True).ToString
         ' The stored default is kept in hundredths. A stored 250 is shown as 2,50.
         TextBox60.Text = FormatNumber((My.Settings.GrenzwertVorgabe) / 100, 2, , , TriState.True).ToString
+        ' TextBox61 = TextBox6 × TextBox60 / 100, using the TextBox60 just set. For example,
+        ' 1.000,00 × 2,50 / 100 gives 25,00.
+        TextBox61.Text = FormatNumber(CDbl(TextBox6.Text) * CDbl(TextBox60.Text) / 100, 2, , , TriState.True).ToString
 
         AnteilGrenzwerte()
 
@@ -150,7 +150,7 @@ Partial Public Class Dialog_Main
 
         'Bei Aufruf immer alles löschen
         HScrollBar16.Value = 0
-        HScrollBar16.Value = 0
+        HScrollBar17.Value = 0
         TextBox58.Text = 0
         TextBox59.Text = 0
         Label142.Text = ""
@@ -183,9 +183,9 @@ Partial Public Class Dialog_Main
         Label80.Text = "1"
         Label81.Text = "1"
 
-        ' "A" and "B" enable opposite control sets. Any other value leaves the designer's enabled
-        ' states untouched.
-        If My.Settings.AB2063 = "A" Then
+        ' The A2063 versions ("A2009", "A2015", "A2021") and "B" enable opposite control sets. Any
+        ' other value leaves the designer's enabled states untouched.
+        If My.Settings.AB2063 Like "A*" Then
             Me.Text = "V-Dat A2063 Ing. Hans Muster"
             GroupBox25.Enabled = True
             Button9.Enabled = True
