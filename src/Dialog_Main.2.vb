@@ -233,27 +233,27 @@ Partial Public Class Dialog_Main
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
         ' The first call opens the help file, and the second jumps to the keyword in its index.
         Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm")
-        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", HelpNavigator.KeywordIndex, "Var-Berechnungen")
+        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", "Var-Berechnungen")
     End Sub
 
     Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
         Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm")
-        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", HelpNavigator.KeywordIndex, "Import-B2063-Preise")
+        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", "Import-B2063-Preise")
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm")
-        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", HelpNavigator.KeywordIndex, "Import-B2063-Preise")
+        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", "Import-B2063-Preise")
     End Sub
 
     Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
         Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm")
-        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", HelpNavigator.KeywordIndex, "Linear-Berechnungen")
+        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", "Linear-Berechnungen")
     End Sub
 
     Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
         Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm")
-        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", HelpNavigator.KeywordIndex, "Rundung")
+        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", "Rundung")
     End Sub
 
     ''' <summary>

@@ -979,6 +979,6 @@ Public Class DruckPositionen
 
     Private Sub Button1_Click_1(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         System.Windows.Forms.Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm")
-        System.Windows.Forms.Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", HelpNavigator.KeywordIndex, "Suche")
+        System.Windows.Forms.Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", "Suche")
     End Sub
 End Class

@@ -767,10 +767,10 @@ Druckende:
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        ' The first call opens the help file, and the second one goes to the keyword
-        ' "Druck_Projekt" in its index.
+        ' The first call opens the help file, and the second one asks for the keyword
+        ' "Druck_Projekt".
         Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm")
-        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", HelpNavigator.KeywordIndex, "Druck_Projekt")
+        Help.ShowHelp(Me, "V-Dat ÖNORM Help.chm", "Druck_Projekt")
     End Sub
 
 End Class

@@ -36,13 +36,13 @@ Public Class Form9_update
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        System.Diagnostics.Process.Start("http://www.ing-beispiel.example/download/V-Dat.zip")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.ing-beispiel.example/download/V-Dat.zip")
     End Sub
     Private Sub LinkLabel2_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        System.Diagnostics.Process.Start("http://www.ing-beispiel.example")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.ing-beispiel.example")
     End Sub
     Private Sub LinkLabel3_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        System.Diagnostics.Process.Start("Mailto:software@ing-beispiel.example")
+        System.Diagnostics.Process.Start("xdg-open", "Mailto:software@ing-beispiel.example")
 
     End Sub
 End Class

@@ -22,7 +22,7 @@ Module Module_E_Mail
     End If
 
     Try
-      Process.Start(sMail)
+      Process.Start("xdg-open", """" & sMail & """")
     Catch
       oSuccess = False
     End Try
