@@ -16,6 +16,19 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Mono's print preview has a print button that does nothing and leaves the document on its
+    ''' preview controller. Here that button closes the preview with OK, so the caller's own
+    ''' "= OK Then Print()" prints, and closing gives the document a printer controller again.
+    ''' .NET's preview has no ToolBar and is left as it is.
+    ''' </summary>
+    Friend Shared Sub VorschauDruckbar(Vorschau As PrintPreviewDialog)
+        For Each Leiste As ToolBar In Vorschau.Controls.OfType(Of ToolBar)()
+            AddHandler Leiste.ButtonClick, Sub(s, a) If Equals(a.Button.Tag, 0) Then Vorschau.DialogResult = DialogResult.OK
+            AddHandler Vorschau.FormClosed, Sub(s, a) Vorschau.Document.PrintController = New StandardPrintController()
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Draws the whole label sheet in one call. HasMorePages is never set, so it stays False and
     ''' printing stops after this page. The fonts are created and disposed within each call.
     ''' </summary>

@@ -45,6 +45,7 @@ Public Class Form6
         PageSetupDialog1.Document = PrintDocumentLV
         PrintDialog1.Document = PrintDocumentLV
         PrintPreviewDialog1.Document = PrintDocumentLV
+        Form1.VorschauDruckbar(PrintPreviewDialog1)
 
         ' Label2 has no designer text, so it stays blank when no printer is stored.
         If My.Settings.Druckerauswahl <> "" Then Label2.Text = My.Settings.Druckerauswahl
@@ -231,13 +232,14 @@ Handles PrintDocumentLV.EndPrint
         Dim SA13 As String = Mid(Form1.DataGridView3.Columns(23).Name.ToString(), 1, 10)
 
         Dim dgr As Graphics = e.Graphics
-        ' From here on every coordinate and the pen width are in millimetres. Font sizes stay in
-        ' points.
-        dgr.PageUnit = GraphicsUnit.Millimeter
-        Dim Schrift As New System.Drawing.Font("Arial", 8)
-        Dim SchriftFett As New System.Drawing.Font("Arial", 8, FontStyle.Bold)
-        Dim SchriftGross As New System.Drawing.Font("Arial", 12, FontStyle.Bold)
-        Dim SchriftGrau As New System.Drawing.Font("Arial", 48, FontStyle.Bold)
+        ' From here on every coordinate and the pen width are in millimetres: a scale from the
+        ' page's 1/100 inch, because Mono's DrawString places text by PageUnit-less coordinates.
+        ' The scale enlarges the fonts as well, so their point sizes are taken times 0.254.
+        dgr.Transform = New Drawing2D.Matrix(100 / 25.4F, 0, 0, 100 / 25.4F, 0, 0)
+        Dim Schrift As New System.Drawing.Font("Arial", 8 * 0.254F)
+        Dim SchriftFett As New System.Drawing.Font("Arial", 8 * 0.254F, FontStyle.Bold)
+        Dim SchriftGross As New System.Drawing.Font("Arial", 12 * 0.254F, FontStyle.Bold)
+        Dim SchriftGrau As New System.Drawing.Font("Arial", 48 * 0.254F, FontStyle.Bold)
 
         ' With Far alignment the text ends at the given x. That puts each value flush against the
         ' right border of its column.
@@ -734,8 +736,8 @@ Druckende:
             e.HasMorePages = True
         Else
             e.HasMorePages = False
-            e.Graphics.Dispose()
-            dgr.Dispose()
+            ' e.Graphics belongs to the print controller, which still ends the page with it; it is
+            ' not disposed here (Mono's printing crashes on a disposed page).
         End If
 
         ' The fonts and formats are created anew for each page and released here, at the end of

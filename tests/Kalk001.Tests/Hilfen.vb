@@ -52,6 +52,9 @@ Public Module Hilfen
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal Then
                 Dim Text As String = f.Text
+                ' Mono's MessageBox draws its message itself and keeps it in a private field.
+                Dim Nachricht = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If Nachricht IsNot Nothing Then Text &= " | " & CStr(Nachricht.GetValue(f))
                 For Each c As Control In f.Controls
                     Text &= " | " & c.Text
                 Next
