@@ -141,6 +141,16 @@ Partial Public Class Form1
 
         'Gibt es Arbeitsauftrage?
         Dim u As String = Command()
+        ' A project passed on the command line (a double-clicked *.VD, registered above with its
+        ' path in quotes) is opened as "Projekt öffnen" opens it.
+        u = Trim(Replace(u, """", ""))
+        If u <> "" AndAlso My.Computer.FileSystem.FileExists(u) Then
+            DateiPrüfung(u)
+            If My.Settings.AB2063 = "B" Then ProjektB2063(u)
+            If My.Settings.AB2063 = "A2009" Then ProjektA2063_2009(u)
+            If My.Settings.AB2063 = "A2015" Then ProjektA2063_2015(u)
+            If My.Settings.AB2063 = "A2021" Then ProjektA2063_2021(u)
+        End If
 
 
         ' This persists the cleared project fields and the window settings read above. A later

@@ -1023,7 +1023,7 @@ Module Module_Import_Basis_A2063_2015
     ''' This builds a VAPreise element with twelve VA blocks. Only preisanteil1 and preisanteil2 are
     ''' filled; gesamt and positionspreis stay empty.
     ''' </summary>
-    Function VAPreiseProjektx(PRA1VA01, PRA1VA02, PRA1VA03, PRA1VA04, PRA1VA05, PRA1VA06, PRA1VA07, PRA1VA08, PRA1VA09, PRA1VA10, PRA1VA11, PRA1VA12, PRA2VA01, PRA2VA02, PRA2VA03, PRA2VA04, PRA2VA05, PRA2VA06, PRA2VA07, PRA2VA08, PRA2VA09, PRA2VA10, PRA2VA11, PRA2VA12) As String
+    Function VAPreiseProjektx(PRA1VA01, PRA1VA02, PRA1VA03, PRA1VA04, PRA1VA05, PRA1VA06, PRA1VA07, PRA1VA08, PRA1VA09, PRA1VA10, PRA1VA11, PRA1VA12, PRA2VA01, PRA2VA02, PRA2VA03, PRA2VA04, PRA2VA05, PRA2VA06, PRA2VA07, PRA2VA08, PRA2VA09, PRA2VA10, PRA2VA11, PRA2VA12) As XElement
 
         ' The default namespace of the literal must equal the imported one, or the lookups below
         ' match nothing.

@@ -800,7 +800,7 @@ Module Module_Import_Basis_A2063_2021
     ''' </summary>
     Function VAPreiseProjektx(ByVal PRA1VA01, ByVal PRA1VA02, ByVal PRA1VA03, ByVal PRA1VA04, ByVal PRA1VA05, ByVal PRA1VA06, ByVal PRA1VA07, ByVal PRA1VA08,
                             ByVal PRA1VA09, ByVal PRA1VA10, ByVal PRA1VA11, ByVal PRA1VA12, ByVal PRA2VA01, ByVal PRA2VA02, ByVal PRA2VA03, ByVal PRA2VA04, ByVal PRA2VA05, ByVal PRA2VA06, ByVal PRA2VA07, ByVal PRA2VA08,
-                            ByVal PRA2VA09, ByVal PRA2VA10, ByVal PRA2VA11, ByVal PRA2VA12) As String
+                            ByVal PRA2VA09, ByVal PRA2VA10, ByVal PRA2VA11, ByVal PRA2VA12) As XElement
 
 
         ' New Format LV

@@ -14,8 +14,29 @@ Partial Module Module_Projekt_öffnen_A2063_2009
     Dim EPVA01, EPVA02, EPVA03, EPVA04, EPVA05, EPVA06, EPVA07, EPVA08, EPVA09, EPVA10, EPVA11, EPVA12 As String
     Dim PPVA01, PPVA02, PPVA03, PPVA04, PPVA05, PPVA06, PPVA07, PPVA08, PPVA09, PPVA10, PPVA11, PPVA12 As String
 
+    ''' <summary>
+    ''' Opens a project as ProjektB2063 does: the path (a double-clicked one first) becomes the
+    ''' save path, the file becomes the working copy Kalk_Temp.onlv that saving, export and the
+    ''' long text read, and Lesen fills the grids from the file's top group level.
+    ''' </summary>
     Public Sub ProjektA2063_2009(ByVal DateiProjektDClick As String, Optional ByVal FileNameProjekt As String = "")
-        Throw New NotImplementedException("Issue 4")
+        If DateiProjektDClick <> "" Then FileNameProjekt = DateiProjektDClick
+        My.Settings.SpeicherPfad = FileNameProjekt
+        My.Settings.EndungExport = "onlv"
+        My.Settings.Save()
+        My.Computer.FileSystem.CopyFile(FileNameProjekt, My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp.onlv", True)
+        Dim ns As XNamespace = "http://www.oenorm.at/schema/A2063/2009-06-01"
+        Dim xml1 As XDocument = XDocument.Load(FileNameProjekt)
+        ' Start and end tags are counted, as FileA2063_LV counts them; Lesen halves the number.
+        ZeilenXML = 2 * (xml1.Descendants(ns + "folgeposition").Count + xml1.Descendants(ns + "ungeteilteposition").Count)
+        If xml1.Descendants(ns + "gliederung-hg").Value <> Nothing Then
+            Lesen(FileNameProjekt, "H")
+        ElseIf xml1.Descendants(ns + "gliederung-og").Value <> Nothing Then
+            Lesen(FileNameProjekt, "O")
+        Else
+            Lesen(FileNameProjekt, "L")
+        End If
+        Form1.ToolStripProgressBar1.Visible = False
     End Sub
 
 

@@ -1,8 +1,43 @@
 Partial Module Module_Projekt_speichern_A2063_2009
 
+    ''' <summary>
+    ''' Writes the project to FileNameProjektA2063: the working copy FileName with the variant
+    ''' names and each priced position's twelve variant prices, as the 2009 project reader reads them.
+    ''' </summary>
     Public Sub Lesen(ByVal FileName As String, ByVal Gruppe As String)
-        Throw New NotImplementedException("Issue 4")
+        Projekt_schreiben(FileName, Gruppe, "http://www.oenorm.at/schema/A2063/2009-06-01", Namen(), FileNameProjektA2063,
+            Function(i) Module_Import_Basis_A2063_2009.VAPreiseProjektx(Preis(i, 12), Preis(i, 13), Preis(i, 14), Preis(i, 15), Preis(i, 16), Preis(i, 17), Preis(i, 18), Preis(i, 19), Preis(i, 20), Preis(i, 21), Preis(i, 22), Preis(i, 23),
+                                                                      Preis(i + 1, 12), Preis(i + 1, 13), Preis(i + 1, 14), Preis(i + 1, 15), Preis(i + 1, 16), Preis(i + 1, 17), Preis(i + 1, 18), Preis(i + 1, 19), Preis(i + 1, 20), Preis(i + 1, 21), Preis(i + 1, 22), Preis(i + 1, 23)))
     End Sub
+
+    ''' <summary>
+    ''' Shared by the three A2063 project writers. Old VANamen and VAPreise go first, so a second
+    ''' save does not repeat them. The positions are walked from level Gruppe in the order the
+    ''' project readers fill the grid: in each positionen child the folgeposition children, then
+    ''' the ungeteilteposition children; each one with quantity and unit is one six-row block, and
+    ''' VAPreise(first row) is appended after its base prices.
+    ''' </summary>
+    Friend Sub Projekt_schreiben(FileName As String, Gruppe As String, ns As XNamespace, VANamen As XElement, Ziel As String, VAPreise As Func(Of Integer, XElement))
+        Dim xDoc As XDocument = XDocument.Load(FileName)
+        xDoc.Descendants(ns + "VANamen").Remove()
+        xDoc.Descendants(ns + "VAPreise").Remove()
+        Dim Zeile As Integer = 0
+        For Each xPos In xDoc.Descendants(ns + If(Gruppe = "H", "hg-liste", If(Gruppe = "O", "og-liste", "lg-liste"))).Descendants(ns + "positionen").Elements().ToList()
+            For Each C In xPos.Descendants(ns + "folgeposition").Elements().Concat(xPos.Descendants(ns + "ungeteilteposition").Elements()).ToList()
+                If C.Descendants(ns + "lvmenge").Value <> Nothing AndAlso C.Descendants(ns + "einheit").Value <> Nothing Then
+                    C.Add(VAPreise(Zeile))
+                    Zeile += 6
+                End If
+            Next
+        Next
+        xDoc.Root.Add(VANamen)
+        xDoc.Save(Ziel)
+    End Sub
+
+    ''' <summary>A grid price as the project readers take it back: dot decimals, no grouping.</summary>
+    Friend Function Preis(Zeile As Integer, Spalte As Integer) As String
+        Return CDbl(Form1.DataGridView1.Rows(Zeile).Cells(Spalte).Value).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
+    End Function
 
     Dim FileNameExport As String
     Dim Ausschreiber As String
@@ -162,8 +197,9 @@ Partial Module Module_Projekt_speichern_A2063_2009
         Dim WorkingDirectory As String = My.Computer.FileSystem.SpecialDirectories.Temp
         Dim FileName As String = WorkingDirectory & "\Kalk_Temp.onlv"
 
-        ' Until "save as" has run in this session, FileNameProjektA2063 is Nothing, and that part
-        ' of the title is empty.
+        ' The plain save writes to the project that is open (SpeicherPfad, set on opening and by
+        ' "save as").
+        FileNameProjektA2063 = My.Settings.SpeicherPfad
         Form1.Text = " V-Dat ÖNORM A2063 / 2009  Projekt:  " & FileNameProjektA2063 & "    " & My.Settings.Projektname
         Form1.ToolStripStatusLabel12.Text = "Speichern..."
 

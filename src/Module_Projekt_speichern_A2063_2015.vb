@@ -3,8 +3,14 @@ Imports System.IO.Compression
 
 Partial Module Module_Projekt_speichern_A2063_2015
 
+    ''' <summary>
+    ''' Writes the project to FileNameProjektA2063: the working copy FileName with the variant
+    ''' names and each priced position's twelve variant prices, as the 2015 project reader reads them.
+    ''' </summary>
     Public Sub Lesen(ByVal FileName As String, ByVal Gruppe As String)
-        Throw New NotImplementedException("Issue 4")
+        Projekt_schreiben(FileName, Gruppe, "http://www.oenorm.at/schema/A2063/2015-07-15", Namen(), FileNameProjektA2063,
+            Function(i) Module_Import_Basis_A2063_2015.VAPreiseProjektx(Preis(i, 12), Preis(i, 13), Preis(i, 14), Preis(i, 15), Preis(i, 16), Preis(i, 17), Preis(i, 18), Preis(i, 19), Preis(i, 20), Preis(i, 21), Preis(i, 22), Preis(i, 23),
+                                                                      Preis(i + 1, 12), Preis(i + 1, 13), Preis(i + 1, 14), Preis(i + 1, 15), Preis(i + 1, 16), Preis(i + 1, 17), Preis(i + 1, 18), Preis(i + 1, 19), Preis(i + 1, 20), Preis(i + 1, 21), Preis(i + 1, 22), Preis(i + 1, 23)))
     End Sub
 
     Dim FileNameExport, Ausschreiber, Auftraggeber, Preisbasis, LVVersion, Nr0, Planer,
@@ -59,7 +65,9 @@ Partial Module Module_Projekt_speichern_A2063_2015
         ' XDocument.Load throws if it is missing or not well-formed XML.
         Dim FileNameVariableLV = Temp_Ordner + "\Kalk_Temp" + ".onlv"
 
-        ' Shows the module-level project path, which only a "Save as" in this session sets.
+        ' The plain save writes to the project that is open (SpeicherPfad, set on opening and by
+        ' "save as").
+        FileNameProjektA2063 = My.Settings.SpeicherPfad
         Form1.Text = " V-Dat ÖNORM A2063 / 2015  Projekt:  " & FileNameProjektA2063 & "    " & My.Settings.Projektname
 
         Form1.ToolStripStatusLabel12.Text = "Speichern..."

@@ -1,7 +1,13 @@
 Partial Module Module_Projekt_speichern_A2063_2021
 
+    ''' <summary>
+    ''' Writes the project to FileNameProjektA2063: the working copy FileName with the variant
+    ''' names and each priced position's twelve variant prices, as the 2021 project reader reads them.
+    ''' </summary>
     Public Sub Lesen(ByVal FileName As String, ByVal Gruppe As String)
-        Throw New NotImplementedException("Issue 4")
+        Projekt_schreiben(FileName, Gruppe, "http://www.oenorm.at/schema/A2063/2021-03-01", Namen(), FileNameProjektA2063,
+            Function(i) Module_Import_Basis_A2063_2021.VAPreiseProjektx(Preis(i, 12), Preis(i, 13), Preis(i, 14), Preis(i, 15), Preis(i, 16), Preis(i, 17), Preis(i, 18), Preis(i, 19), Preis(i, 20), Preis(i, 21), Preis(i, 22), Preis(i, 23),
+                                                                      Preis(i + 1, 12), Preis(i + 1, 13), Preis(i + 1, 14), Preis(i + 1, 15), Preis(i + 1, 16), Preis(i + 1, 17), Preis(i + 1, 18), Preis(i + 1, 19), Preis(i + 1, 20), Preis(i + 1, 21), Preis(i + 1, 22), Preis(i + 1, 23)))
     End Sub
     Dim LfdPosNr As Integer = 0, FileNameExport As String, FileNameBasis As String = Nothing, Temp_Ordner As String = My.Computer.FileSystem.SpecialDirectories.Temp,
             Ausschreiber, Auftraggeber, Preisbasis, LVVersion, Nr0, Planer, Nr1, Bieter, BieterNR, Projektname As String,
@@ -54,8 +60,9 @@ Partial Module Module_Projekt_speichern_A2063_2021
         ' not well-formed XML.
         Dim TemporaereDateiEinlesen2 As String = MeinTemp_Ordner & "\Kalk_Temp.onlv"
 
-        ' Shows whatever path FileNameProjektA2063 holds. While it is Nothing it concatenates as
-        ' empty, and the title shows no path.
+        ' The plain save writes to the project that is open (SpeicherPfad, set on opening and by
+        ' "save as").
+        FileNameProjektA2063 = My.Settings.SpeicherPfad
         Form1.Text = " V-Dat ÖNORM A2063 / 2021  Projekt:  " & FileNameProjektA2063 & "    " & My.Settings.Projektname
         Form1.ToolStripStatusLabel12.Text = "Speichern..."
 
