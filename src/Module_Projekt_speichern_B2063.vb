@@ -3,8 +3,8 @@ Module Module_Projekt_speichern_B2063
     Dim iLV As Integer
     Dim CellColInd As Integer = Form1.DataGridView1.CurrentCellAddress.X
     ''' <summary>
-    ''' Zeilen is read once, when the module is first used, so later changes to the grid's row count
-    ''' do not reach it. It is the index of the last row.
+    ''' Zeilen is the index of the last row, read again at the start of each save, so a list opened
+    ''' later in the session is written in full.
     ''' </summary>
     Dim Zeilen As Integer = Form1.DataGridView1.Rows.Count - 1
 
@@ -69,10 +69,12 @@ Module Module_Projekt_speichern_B2063
     Dim Daten2063_ As String
     Dim Daten2063a As String
     Dim VerglB2063 As String
+    Dim ZB2063 As String = ""
     Dim FileName As String
     Dim Datenzeile As String
 
     Sub Projekt_speichernB2063()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
 
         ' The bar moves one step per six-row block. With 60 rows, Zeilen is 59 and the maximum is
         ' 60 / 6 = 10.
@@ -126,6 +128,7 @@ Module Module_Projekt_speichern_B2063
             ' stay as they are.
             If Len(Daten2063_) < 376 Then Daten2063_ += Space(288)
             SatzArt = Mid(Daten2063_, 13, 1)
+            If SatzArt = "N" Then ZB2063 = Trim(Mid(Daten2063_, 19, 1))
             Select Case SatzArt
                 Case "0"
                     ' The yyyyMMdd value is 8 characters, so only columns 63 to 70 change and 71
@@ -138,9 +141,9 @@ Module Module_Projekt_speichern_B2063
                     Mid(Daten2063_, 89, 288) = PRA2 + VA01 + VA02 + VA03 + VA04 + VA05 + VA06 + VA07 + VA08 + VA09 + VA10 + VA11
                     SchreibeDatei.WriteLine(Daten2063_)
                 Case "S"
-                    ' The first 12 characters are the position key that Daten compares with HG,
-                    ' OG, LG and Pos from the grid.
-                    VerglB2063 = Mid(Daten2063_, 1, 12)
+                    ' The first 12 characters and Z of the N record before are the position key
+                    ' that Daten compares with HG, OG, LG, Pos and Z from the grid.
+                    VerglB2063 = Mid(Daten2063_, 1, 12) & ZB2063
                     Datenzeile = Daten(Daten2063_)
                     SchreibeDatei.WriteLine(Datenzeile)
                 ' Catches every other record type, and these lines are copied unchanged.
@@ -169,6 +172,7 @@ Module Module_Projekt_speichern_B2063
     ''' writes the same records as Projekt_speichernB2063.
     ''' </summary>
     Sub Projekt_speichern_unterB2063()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
         Form1.ToolStripProgressBar1.Maximum = (Zeilen + 1) / 6
         Form1.ToolStripProgressBar1.Minimum = 0
         Form1.ToolStripProgressBar1.Value = 0
@@ -251,6 +255,7 @@ Module Module_Projekt_speichern_B2063
             If Daten2063_ = "" Then Exit Do
             If Len(Daten2063_) < 376 Then Daten2063_ += Space(288)
             SatzArt = Mid(Daten2063_, 13, 1)
+            If SatzArt = "N" Then ZB2063 = Trim(Mid(Daten2063_, 19, 1))
             Select Case SatzArt
                 Case "0"
                     Mid(Daten2063_, 63, 12) = Format(My.Settings.Angebotsabgabe, "yyyy") & Format(My.Settings.Angebotsabgabe, "MM") & Format(My.Settings.Angebotsabgabe, "dd")
@@ -259,7 +264,7 @@ Module Module_Projekt_speichern_B2063
                     Mid(Daten2063_, 89, 288) = PRA2 + VA01 + VA02 + VA03 + VA04 + VA05 + VA06 + VA07 + VA08 + VA09 + VA10 + VA11
                     SchreibeDatei.WriteLine(Daten2063_)
                 Case "S"
-                    VerglB2063 = Mid(Daten2063_, 1, 12)
+                    VerglB2063 = Mid(Daten2063_, 1, 12) & ZB2063
                     Datenzeile = Daten(Daten2063_)
                     SchreibeDatei.WriteLine(Datenzeile)
                 Case Is <> "0", Is <> "2", Is <> "S"
@@ -295,8 +300,9 @@ Module Module_Projekt_speichern_B2063
             LG = Form1.DataGridView1.Rows(iLV).Cells(3).Value
             Pos = Form1.DataGridView1.Rows(iLV).Cells(4).Value
             ' A null cell adds nothing to the key, so the grid values must make up all 12
-            ' characters, padding included.
-            VerglPosLV = HG & OG & LG & Pos
+            ' characters, padding included. Z (column 5) tells apart positions with the same
+            ' number.
+            VerglPosLV = HG & OG & LG & Pos & Form1.DataGridView1.Rows(iLV).Cells(5).Value
 
             If VerglPosLV = VerglB2063 Then
                 Form1.ToolStripProgressBar1.ForeColor = Color.Red
