@@ -334,7 +334,7 @@ Module Module_Calc
         Dim ColIndex As Integer = 11
         Dim MINPP As Long = 0
         Dim PerPP As Long = 0
-        Dim TarColumn As Integer = 0
+        Dim TarColumn As Integer = 11
         Dim Finnis As Integer = Form1.DataGridView1.Rows.Count - 1
         For RowIndex = 3 To Finnis Step 6
             ColIndex = 11

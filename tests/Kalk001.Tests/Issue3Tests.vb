@@ -2,7 +2,7 @@ Imports Kalk001
 
 Public Class Issue3Tests
 
-    Private Function Laden(Datei As String) As Form1
+    Friend Shared Function Laden(Datei As String) As Form1
         Dim f As Form1 = NeuesForm1()
         Select Case Path.GetExtension(Datei)
             Case ".DTN" : Kalk001.My.Settings.AB2063 = "B" : Module_Import_Basis_B2063.FileB2063_LV(Probe(Datei))
