@@ -44,6 +44,10 @@ Public Class Issue3GridTests
         Assert.Equal({"750,00", "180,00", "930,00"}, {0, 3, 12}.Select(Function(z) CStr(f.DataGridView2.Rows(z).Cells(12).Value)))
     End Sub
 
+    ''' <summary>
+    ''' Afterwards no block has a price, the first one included: AnteilPP then has to leave the
+    ''' cheapest column at Basis (it used to leave column 0 there, and MIN_Summe threw).
+    ''' </summary>
     <Fact>
     Public Sub LoeschenSpalte_Basis_SetztAllesAufNull()
         Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
