@@ -233,7 +233,7 @@ Handles PrintDocumentLV.EndPrint
 
         Dim dgr As Graphics = e.Graphics
         ' From here on every coordinate and the pen width are in millimetres: a scale from the
-        ' page's 1/100 inch, because Mono's DrawString places text by PageUnit-less coordinates.
+        ' page's 1/100 inch, not PageUnit, which Mono's DrawString ignores when it places text.
         ' The scale enlarges the fonts as well, so their point sizes are taken times 0.254.
         dgr.Transform = New Drawing2D.Matrix(100 / 25.4F, 0, 0, 100 / 25.4F, 0, 0)
         Dim Schrift As New System.Drawing.Font("Arial", 8 * 0.254F)
