@@ -1,7 +1,20 @@
 Public Class Dialog_SpaltenNamen
 
+    ''' <summary>
+    ''' Asks for the new name of variant column ColumnIndex and gives it to that column in all
+    ''' three grids: saves and exports read grid 1's names, prints grid 3's. An empty name is
+    ''' refused and nothing changes.
+    ''' </summary>
     Public Sub Start_Spaltenname(ByVal ColumnIndex As Integer)
-        Throw New NotImplementedException("Issue 5")
+        TextBox1.Text = Form1.DataGridView3.Columns(ColumnIndex).Name
+        If ShowDialog() <> DialogResult.OK Then Exit Sub
+        If Trim(TextBox1.Text) = "" Then
+            MsgBox("Der Name der Variante darf nicht leer sein!", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Form1.DataGridView1.Columns(ColumnIndex).Name = Trim(TextBox1.Text)
+        Form1.DataGridView2.Columns(ColumnIndex).Name = Trim(TextBox1.Text)
+        Form1.DataGridView3.Columns(ColumnIndex).Name = Trim(TextBox1.Text)
     End Sub
 
 End Class
