@@ -61,4 +61,26 @@ Public Module Hilfen
         Next
     End Sub
 
+    ''' <summary>
+    ''' Answers the next file dialog as a user does: types Pfad as its file name and clicks its
+    ''' Save/Open button. On Mono a FileDialog is a modal Form that counts any other close as
+    ''' Cancel, so until then the answerer closes nothing (no other modal form may come first).
+    ''' </summary>
+    Public Sub DateiWaehlen(Pfad As String)
+        Dim Vorher As DialogResult = Antwort
+        Beantworten(DialogResult.None)
+        Dim T As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler T.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal AndAlso f.GetType().DeclaringType Is GetType(CommonDialog) Then
+                                       T.Dispose()
+                                       f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Pfad
+                                       Beantworten(Vorher)
+                                       CType(f.AcceptButton, Button).PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+    End Sub
+
 End Module
