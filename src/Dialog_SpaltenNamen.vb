@@ -15,6 +15,8 @@ Public Class Dialog_SpaltenNamen
         Form1.DataGridView1.Columns(ColumnIndex).Name = Trim(TextBox1.Text)
         Form1.DataGridView2.Columns(ColumnIndex).Name = Trim(TextBox1.Text)
         Form1.DataGridView3.Columns(ColumnIndex).Name = Trim(TextBox1.Text)
+        ' The headers show the names. Mono repaints a renamed header only when asked to.
+        Form1.DataGridView1.Invalidate() : Form1.DataGridView2.Invalidate() : Form1.DataGridView3.Invalidate()
     End Sub
 
 End Class
