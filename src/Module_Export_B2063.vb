@@ -3,8 +3,8 @@ Imports System.Text
 
 Module Module_Export_B2063
     ''' <summary>
-    ''' Both grid row counts are captured once, when the module is first used, not on each export.
-    ''' Daten and DatenGruppensummen loop against these values.
+    ''' Both grid row counts are read again at the start of each export, so a list loaded later in
+    ''' the session goes out in full. Daten and DatenGruppensummen loop against these values.
     ''' </summary>
     Dim ZeilenGRID1 As Integer = Form1.DataGridView1.Rows.Count - 1
     ''' <summary>
@@ -25,6 +25,8 @@ Module Module_Export_B2063
     Dim enc As Encoding = Encoding.GetEncoding(850)
 
     Sub Export_B2063()
+        ZeilenGRID1 = Form1.DataGridView1.Rows.Count - 1
+        ZeilenGRID2 = Form1.DataGridView2.Rows.Count - 3
 
         ' The current cell's column index selects the price variant. The same index is read in
         ' grids 1, 2 and 3. Only columns 11 to 23 are handled by the Select Case blocks in Daten

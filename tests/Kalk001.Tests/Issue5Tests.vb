@@ -62,6 +62,26 @@ Public Class Issue5Tests
         Assert.Contains(Meldungen, Function(m) m.StartsWith("VA02 > Ausgabe auf Datenträger"))
     End Sub
 
+    ''' <summary>The B2063 export takes the row counts of the list that is loaded now, not of the first one.</summary>
+    <Fact>
+    Public Sub Ausgabe_B2063_NachKleinererListeGehtDieGanzeListeHinaus()
+        Dim CP850 As Text.Encoding = Text.Encoding.GetEncoding(850)
+        Dim Klein As String = Path.Combine(Path.GetTempPath(), "klein.DTN")
+        File.WriteAllLines(Klein, File.ReadAllLines(Probe("b2063_basis.DTN"), CP850).Where(Function(z) Not z.StartsWith("010102")), CP850)
+        Dim Ziel As String = Path.Combine(Path.GetTempPath(), "Angebot_gross.DTA")
+        For Each Datei As String In {Klein, Probe("b2063_basis.DTN")}
+            Dim f As Form1 = NeuesForm1()
+            DateiWaehlen(Datei)
+            f.NeuToolStripMenuItem.PerformClick()
+            Bepreisen(f, 13)
+            File.Delete(Ziel)
+            DateiWaehlen(Ziel)
+            Ausgeben()
+        Next
+
+        Assert.Equal(4, File.ReadAllLines(Ziel).Count(Function(z) Mid(z, 13, 1) = "S" AndAlso Trim(Mid(z, 56, 12)) = "1250"))
+    End Sub
+
     <Fact>
     Public Sub Ausgabe_KopfklickZeigtVarianteUndFormat_AbbrechenSchreibtNichts()
         Dim f As Form1 = Laden("a2063_2015.onlv")
