@@ -52,6 +52,9 @@ Public Module Hilfen
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal Then
                 Dim Text As String = f.Text
+                ' Mono's MessageBox draws its message itself and keeps it in a private field.
+                Dim Nachricht = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If Nachricht IsNot Nothing Then Text &= " | " & CStr(Nachricht.GetValue(f))
                 For Each c As Control In f.Controls
                     Text &= " | " & c.Text
                 Next
@@ -59,6 +62,28 @@ Public Module Hilfen
                 f.DialogResult = Antwort
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next file dialog as a user does: types Pfad as its file name and clicks its
+    ''' Save/Open button. On Mono a FileDialog is a modal Form that counts any other close as
+    ''' Cancel, so until then the answerer closes nothing (no other modal form may come first).
+    ''' </summary>
+    Public Sub DateiWaehlen(Pfad As String)
+        Dim Vorher As DialogResult = Antwort
+        Beantworten(DialogResult.None)
+        Dim T As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler T.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal AndAlso f.GetType().DeclaringType Is GetType(CommonDialog) Then
+                                       T.Dispose()
+                                       f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Pfad
+                                       Beantworten(Vorher)
+                                       CType(f.AcceptButton, Button).PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
     End Sub
 
 End Module
