@@ -1266,7 +1266,8 @@ Partial Class Dialog_Main
         '
         'TabControl1
         '
-        ' Sized before the pages are added, as Mono otherwise anchors their buttons to the default size and pushes them out of view.
+        ' Sized before the pages are added: Mono would anchor their buttons to the control's default
+        ' size and push them out of view.
         Me.TabControl1.Size = New System.Drawing.Size(899, 343)
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage11)
