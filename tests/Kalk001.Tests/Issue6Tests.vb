@@ -189,7 +189,7 @@ Public Class Issue6Tests
     End Sub
 
     <Fact>
-    Public Sub Schieber_BleibenNachSchliessenUndOeffnen()
+    Public Sub Schieber_BleibenBisZumNaechstenOeffnenPerSpaltenkopf()
         Dim d As Dialog_Main = Oeffnen(12)
         Dim Werte As Integer() = {170, 80, 70, 130, 300, 85, 200, 75, 250}
         Dim Schieber = Function(x As Dialog_Main) {x.HScrollBar1, x.HScrollBar2, x.HScrollBar3, x.HScrollBar4, x.HScrollBar25, x.HScrollBar24, x.HScrollBar23, x.HScrollBar22, x.HScrollBar20}
@@ -199,9 +199,12 @@ Public Class Issue6Tests
         Next
         d.Close()
         Kalk001.My.Settings.Reload()
+        Ausloesen(f.DataGridView1, "OnColumnHeaderMouseClick", New DataGridViewCellMouseEventArgs(13, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
         d = Kalk001.My.MyProject.Forms.Dialog_Main
-        d.Show()
 
+        Assert.StartsWith("V-Dat B2063", Meldungen.Single())
+        Assert.Equal((13, "Angebot Maier"), (f.DataGridView1.CurrentCellAddress.X, d.Label37.Text))
+        Assert.All({d.Button6, d.Button19, d.Button22, d.Button2, d.Button10}, Sub(b) Assert.True(b.Parent.ClientRectangle.Contains(b.Bounds), b.Text))
         Assert.Equal(Werte, Schieber(d).Select(Function(s) s.Value))
         Assert.Equal({"170", "80", "70", "130", "300", "85", "200", "75", "2,50", "22,50"}, {d.TextBox1, d.TextBox2, d.TextBox3, d.TextBox4, d.TextBox65, d.TextBox64, d.TextBox63, d.TextBox62, d.TextBox60, d.TextBox61}.Select(Function(t) t.Text))
         Assert.True(d.CheckBox5.Checked)
