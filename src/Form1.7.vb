@@ -327,11 +327,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub SpaltenAusblendenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Friend Sub SpaltenAusblendenToolStripMenuItem_Click(sender As Object, e As EventArgs)
         Call Spalten_ausblenden()
     End Sub
 
-    Private Sub SpaltenEinblendenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Friend Sub SpaltenEinblendenToolStripMenuItem_Click(sender As Object, e As EventArgs)
         Call Alle_Spalten_einblenden()
     End Sub
 
@@ -428,7 +428,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Friend Sub Button1_Click(sender As Object, e As EventArgs)
         Call MIN_Summe()
 
 
