@@ -13,7 +13,7 @@ Public Class Dialog_Befehlseingabe
             Case "MIN_Summe"
                 Form1.Button1_Click(sender, e)
             Case Else
-                MsgBox("Unbekannter Befehl: " & TextBox1.Text, MsgBoxStyle.Exclamation)
+                MsgBox("Unbekannter Befehl: " & TextBox1.Text, MsgBoxStyle.Exclamation, "Unbekannter Befehl")
                 Me.DialogResult = DialogResult.None
         End Select
     End Sub

@@ -4,12 +4,14 @@ Public Class Dialog_Einstellungen
 
     ''' <summary>
     ''' Switches the MIN display. On, AnteilPP stores the cheapest column of each block and
-    ''' MIN_Summe its sum; off, the grid's formatting no longer paints the yellow cell.
+    ''' MIN_Summe its sum; off, the grid's formatting no longer paints the yellow cell and the sum
+    ''' is cleared.
     ''' </summary>
     Public Sub MIN_AUSEIN()
         My.Settings.AnzeigeMIN = Not My.Settings.AnzeigeMIN
         My.Settings.Save()
         AnteilPP()
+        If My.Settings.AnzeigeMIN = False And Form1.DataGridView3.Rows.Count > 0 Then Form1.DataGridView3.Rows(0).Cells(7).Value = ""
         Form1.DataGridView1.Refresh()
     End Sub
 
@@ -46,14 +48,29 @@ Public Class Dialog_Einstellungen
         My.Settings.StartordnerExportB2063 = TextBox4.Text
         My.Settings.HzwischenPositionen = NumericUpDown3.Value
         My.Settings.Save()
-        SettingsSpaltenanzahl.Default.Save()
-        SettingsColor.Default.Save()
-        SettingsFont.Default.Save()
+        Speichern(SettingsSpaltenanzahl.Default)
+        Speichern(SettingsColor.Default)
+        Speichern(SettingsFont.Default)
         ' Form1 shows the new variant count at once and the colours on its next formatting.
         Form1.Spalten_ausblenden()
         Form1.Refresh()
         Me.DialogResult = DialogResult.OK
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Mono writes a setting that was never assigned as empty text, which reads back as no colour
+    ''' or font; so every value is assigned before the class is saved. It also writes a font size
+    ''' as "8,25pt" in German, which reads back as 8 without style, so it saves in the invariant culture.
+    ''' </summary>
+    Private Sub Speichern(Einstellungen As System.Configuration.ApplicationSettingsBase)
+        For Each p As System.Configuration.SettingsProperty In Einstellungen.Properties
+            Einstellungen(p.Name) = Einstellungen(p.Name)
+        Next
+        Dim Kultur As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Einstellungen.Save()
+        Threading.Thread.CurrentThread.CurrentCulture = Kultur
     End Sub
 
     Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click

@@ -168,6 +168,15 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ' Mono's DataGridView raises no ColumnHeaderMouseDoubleClick; there a double-click on a header
+    ' is passed on from MouseDoubleClick as the .NET Framework raises it.
+    Private Sub DataGridView2_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles DataGridView2.MouseDoubleClick
+        Dim Treffer As DataGridView.HitTestInfo = DataGridView2.HitTest(e.X, e.Y)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Treffer.Type = DataGridViewHitTestType.ColumnHeader Then
+            DataGridView2_ColumnHeaderMouseDoubleClick(sender, New DataGridViewCellMouseEventArgs(Treffer.ColumnIndex, -1, e.X, e.Y, e))
+        End If
+    End Sub
+
     ''' <summary>
     ''' Autosave runs only when the grid has rows, the feature is switched on
     ''' (AutomatischesSpeichernEin) and a save is pending (AutomatischesSpeichern). Each save clears

@@ -51,18 +51,21 @@ Partial Class Form7
         '
         Me.LG.HeaderText = "LG"
         Me.LG.Name = "LG"
+        Me.LG.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.LG.Width = 60
         '
         'Krit
         '
         Me.Krit.HeaderText = "Kurztext enthält"
         Me.Krit.Name = "Krit"
+        Me.Krit.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Krit.Width = 250
         '
         'EH
         '
         Me.EH.HeaderText = "EH"
         Me.EH.Name = "EH"
+        Me.EH.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.EH.Width = 60
         '
         'OK_Button
