@@ -126,6 +126,7 @@ Public Class Issue7Tests
             f.DataGridView1.Rows(b * 6 + 4).Cells(8).Value = "12"
             f.DataGridView1.Rows(b * 6 + 3).Cells(12).Value = (10 * (b + 1)).ToString("0.00")
         Next
+        f.DataGridView2.Columns(23).Visible = False
         Dim d As Dialog_Befehlseingabe = Kalk001.My.MyProject.Forms.Dialog_Befehlseingabe
         d.Show()
         d.TextBox1.Text = Befehl
