@@ -2,7 +2,7 @@ Imports Kalk001
 
 Public Class Issue3Tests
 
-    Private Function Laden(Datei As String) As Form1
+    Friend Shared Function Laden(Datei As String) As Form1
         Dim f As Form1 = NeuesForm1()
         Select Case Path.GetExtension(Datei)
             Case ".DTN" : Kalk001.My.Settings.AB2063 = "B" : Module_Import_Basis_B2063.FileB2063_LV(Probe(Datei))
@@ -32,6 +32,24 @@ Public Class Issue3Tests
         Assert.Equal("900,00", f.DataGridView2.Rows(Gruppenzeilen - 3).Cells(11).Value)
         Assert.Equal("900,00", f.DataGridView3.Rows(0).Cells(11).Value)
         Assert.Equal("1.080,00", f.DataGridView3.Rows(2).Cells(11).Value)
+    End Sub
+
+    <Theory>
+    <InlineData("b2063_basis.DTN", "Humus abtragen")>
+    <InlineData("a2063_2009.onlv", "Humus abtragen 20 cm")>
+    <InlineData("a2063_2015.onlv", "Humus abtragen 20 cm")>
+    <InlineData("a2063_2021.onlv", "Humus abtragen 20 cm")>
+    Public Sub Langtext_DoppelklickAufKurztextZeigtForm4(Datei As String, Kurztext As String)
+        Dim f As Form1 = Laden(Datei)
+        Dim Form4 As Form4 = Kalk001.My.MyProject.Forms.Form4
+        Form4.RichTextBox1.Text = ""
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(7)
+        GetType(Form1).GetMethod("DataGridView1_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(f, {f.DataGridView1, New DataGridViewCellEventArgs(7, 0)})
+
+        Assert.Equal(Kurztext, Form4.TextBox6.Text)
+        Assert.NotEqual("", Form4.RichTextBox1.Text.Trim)
     End Sub
 
 End Class
