@@ -135,7 +135,7 @@ Public Class Issue7Tests
             Case "Spalten_ausblenden" : Assert.False(f.DataGridView2.Columns(14).Visible)
             Case "Alle_Spalten_einblenden" : Assert.True(f.DataGridView2.Columns(23).Visible)
             Case "MIN_Summe" : Assert.Equal(100L, f.DataGridView3.Rows(0).Cells(7).Value)
-            Case Else : Assert.Equal({"Unbekannter Befehl | OK"}, Meldungen) : Assert.Equal(DialogResult.None, d.DialogResult)
+            Case Else : Assert.Contains("Unbekannter Befehl: Unsinn", Assert.Single(Meldungen)) : Assert.Equal(DialogResult.None, d.DialogResult)
         End Select
         SettingsSpaltenanzahl.Default.Reload()
     End Sub
