@@ -51,19 +51,10 @@ Public Class Issue6Tests
         CType(d.Controls.Find(Name, True)(0), RadioButton).Checked = True
     End Sub
 
-    ''' <summary>
-    ''' Clicks Knopf and chooses Datei in the file dialog it opens, by the dialog's Open button (Mono's
-    ''' dialog returns Cancel when closed in any other way).
-    ''' </summary>
+    ''' <summary>Clicks Knopf and chooses Datei in the file dialog it opens.</summary>
     Private Sub Waehlen(Knopf As Button, Datei As String)
-        f.OpenFileDialog1.FileName = Datei
-        Beantworten(DialogResult.None)
-        Using Oeffner As New Windows.Forms.Timer With {.Interval = 50}
-            AddHandler Oeffner.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal AndAlso o.AcceptButton IsNot Nothing).ToList().ForEach(Sub(o) o.AcceptButton.PerformClick())
-            Oeffner.Start()
-            Knopf.PerformClick()
-        End Using
-        Beantworten(DialogResult.OK)
+        DateiWaehlen(Datei)
+        Knopf.PerformClick()
     End Sub
 
     ''' <summary>PRA1/PRA2 of each position in column Spalte.</summary>
