@@ -18,6 +18,7 @@ Public Class Issue3Tests
     <Theory>
     <InlineData("b2063_basis.DTN", 15, "000010")>
     <InlineData("a2063_2009.onlv", 9, "0101A")>
+    <InlineData("a2063_2009_hg.onlv", 15, "0101A")>
     <InlineData("a2063_2015.onlv", 9, "0101A")>
     <InlineData("a2063_2021.onlv", 9, "0101A")>
     Public Sub Import_FuelltDieDreiGrids(Datei As String, Gruppenzeilen As Integer, Pos1 As String)
