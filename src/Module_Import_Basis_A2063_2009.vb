@@ -7,7 +7,7 @@ Imports <xmlns="http://www.oenorm.at/schema/A2063/2009-06-01">
 
 ''' <summary>
 ''' Imports an A2063 2009 tender file into Form1's grids. All group, position and price fields are
-''' module-level, so their values persist between positions and between imports.
+''' module-level, so their values persist between positions and (but for HG and OG) between imports.
 ''' </summary>
 Module Module_Import_Basis_A2063_2009
 
@@ -125,6 +125,8 @@ Module Module_Import_Basis_A2063_2009
     Dim PPVA12 As String
 
     Public Sub FileA2063_LV(ByVal FileNameBasis As String)
+        ' A list without main or sub groups must not keep those of the list read before.
+        HG = Nothing : OG = Nothing
 
         ' ******************************************************************************************************************************************************
         ' ***************************************************  XML-Datei aus dem Filesystem auslesen  **********************************************************

@@ -123,6 +123,8 @@ Module Module_Import_Basis_A2063_2015
     Private PPVA12 As String
 
     Sub FileA2063_2015_LV(FileNameBasis As String)
+        ' A list without main or sub groups must not keep those of the list read before.
+        HG = Nothing : OG = Nothing
 
         ' This must be cleared before the validating read, because ValidationCallBack only appends
         ' to this setting.

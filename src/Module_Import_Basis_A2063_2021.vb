@@ -97,6 +97,8 @@ Module Module_Import_Basis_A2063_2021
     ''' if the schema check fails or no position row was produced.
     ''' </summary>
     Sub FileA2063_2021_LV(ByVal FileNameBasis As String)
+        ' A list without main or sub groups must not keep those of the list read before.
+        HG = Nothing : OG = Nothing
         ' Clear the collected schema messages so that the message box shows only errors from this
         ' file. ValidationCallBack appends to this setting.
         My.Settings.Schemaprüfung = Nothing

@@ -14,6 +14,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
     ''' long text read, and Lesen fills the grids from the file's top group level.
     ''' </summary>
     Public Sub ProjektA2063_2021(ByVal DateiProjektDClick As String, Optional ByVal FileNameProjekt As String = "")
+        HG = Nothing : OG = Nothing
         If DateiProjektDClick <> "" Then FileNameProjekt = DateiProjektDClick
         My.Settings.SpeicherPfad = FileNameProjekt
         My.Settings.EndungExport = "onlv"

@@ -450,7 +450,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("1024, 700")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("1867, 1087")> _
         Public Property WindowsSizeForm1() As Global.System.Drawing.Size
             Get
                 Return CType(Me("WindowsSizeForm1"), Global.System.Drawing.Size)

@@ -35,6 +35,15 @@ Public Class Issue3Tests
         Assert.Equal("1.080,00", f.DataGridView3.Rows(2).Cells(11).Value)
     End Sub
 
+    ''' <summary>A list without main groups read after one with them keeps no main group of the first.</summary>
+    <Fact>
+    Public Sub Import_OhneHauptgruppenNachListeMitHauptgruppen()
+        Laden("a2063_2009_hg.onlv")
+        Dim f As Form1 = Laden("a2063_2009.onlv")
+
+        Assert.Equal({"  ", "  ", "01"}, {1, 2, 3}.Select(Function(c) CStr(f.DataGridView1.Rows(0).Cells(c).Value)))
+    End Sub
+
     <Theory>
     <InlineData("b2063_basis.DTN", "Humus abtragen")>
     <InlineData("a2063_2009.onlv", "Humus abtragen 20 cm")>
