@@ -16,21 +16,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
     Public Sub ProjektA2063_2021(ByVal DateiProjektDClick As String, Optional ByVal FileNameProjekt As String = "")
         HG = Nothing : OG = Nothing
         If DateiProjektDClick <> "" Then FileNameProjekt = DateiProjektDClick
-        My.Settings.SpeicherPfad = FileNameProjekt
-        My.Settings.EndungExport = "onlv"
-        My.Settings.Save()
-        My.Computer.FileSystem.CopyFile(FileNameProjekt, My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp.onlv", True)
-        Dim ns As XNamespace = "http://www.oenorm.at/schema/A2063/2021-03-01"
-        Dim xml1 As XDocument = XDocument.Load(FileNameProjekt)
-        ' Start and end tags are counted, as FileA2063_LV counts them; Lesen halves the number.
-        ZeilenXML = 2 * (xml1.Descendants(ns + "folgeposition").Count + xml1.Descendants(ns + "ungeteilteposition").Count)
-        If xml1.Descendants(ns + "gliederung-hg").Value <> Nothing Then
-            Lesen(FileNameProjekt, "H")
-        ElseIf xml1.Descendants(ns + "gliederung-og").Value <> Nothing Then
-            Lesen(FileNameProjekt, "O")
-        Else
-            Lesen(FileNameProjekt, "L")
-        End If
+        Lesen(FileNameProjekt, Projekt_vorbereiten(FileNameProjekt, "http://www.oenorm.at/schema/A2063/2021-03-01", ZeilenXML))
         Form1.ToolStripProgressBar1.Visible = False
     End Sub
 

@@ -22,23 +22,26 @@ Partial Module Module_Projekt_öffnen_A2063_2009
     Public Sub ProjektA2063_2009(ByVal DateiProjektDClick As String, Optional ByVal FileNameProjekt As String = "")
         HG = Nothing : OG = Nothing
         If DateiProjektDClick <> "" Then FileNameProjekt = DateiProjektDClick
+        Lesen(FileNameProjekt, Projekt_vorbereiten(FileNameProjekt, "http://www.oenorm.at/schema/A2063/2009-06-01", ZeilenXML))
+        Form1.ToolStripProgressBar1.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Shared by the three A2063 project openers: makes the file the save path and the working
+    ''' copy, sets ZeilenXML (start and end tags are counted, as FileA2063_LV counts them; Lesen
+    ''' halves the number) and gives the file's top group level for Lesen: "H", "O" or "L".
+    ''' </summary>
+    Friend Function Projekt_vorbereiten(ByVal FileNameProjekt As String, ByVal ns As XNamespace, ByRef ZeilenXML As Integer) As String
         My.Settings.SpeicherPfad = FileNameProjekt
         My.Settings.EndungExport = "onlv"
         My.Settings.Save()
         My.Computer.FileSystem.CopyFile(FileNameProjekt, My.Computer.FileSystem.SpecialDirectories.Temp & "\Kalk_Temp.onlv", True)
-        Dim ns As XNamespace = "http://www.oenorm.at/schema/A2063/2009-06-01"
         Dim xml1 As XDocument = XDocument.Load(FileNameProjekt)
-        ' Start and end tags are counted, as FileA2063_LV counts them; Lesen halves the number.
         ZeilenXML = 2 * (xml1.Descendants(ns + "folgeposition").Count + xml1.Descendants(ns + "ungeteilteposition").Count)
-        If xml1.Descendants(ns + "gliederung-hg").Value <> Nothing Then
-            Lesen(FileNameProjekt, "H")
-        ElseIf xml1.Descendants(ns + "gliederung-og").Value <> Nothing Then
-            Lesen(FileNameProjekt, "O")
-        Else
-            Lesen(FileNameProjekt, "L")
-        End If
-        Form1.ToolStripProgressBar1.Visible = False
-    End Sub
+        If xml1.Descendants(ns + "gliederung-hg").Value <> Nothing Then Return "H"
+        If xml1.Descendants(ns + "gliederung-og").Value <> Nothing Then Return "O"
+        Return "L"
+    End Function
 
 
     ''' <summary>
