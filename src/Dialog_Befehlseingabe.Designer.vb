@@ -45,7 +45,6 @@ Partial Class Dialog_Befehlseingabe
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(75,23)
         Me.OK_Button.Text = "OK"
-        Me.OK_Button.DialogResult = System.Windows.Forms.DialogResult.OK
         '
         'Cancel_Button
         '

@@ -6,7 +6,7 @@ Public Class Form9
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Label1.Text = "Bitte warten..."
         ' The whole form is disabled so the button cannot be pressed twice during a run. It is
-        ' then closed, not re-enabled.
+        ' enabled again only to be closed, as Mono does not close a disabled form.
         Me.Enabled = False
         If RadioButton1.Checked Then
             Module_Billigstpreis.Calc_Min()
@@ -19,6 +19,7 @@ Public Class Form9
         End If
 
 
+        Me.Enabled = True
         Me.Close()
 
     End Sub

@@ -11,6 +11,9 @@ Public Module Hilfen
     ''' <summary>Texts of the message boxes that were answered during the test.</summary>
     Public Meldungen As New List(Of String)
 
+    ''' <summary>A modal form that the answerer leaves open, as the test closes it itself.</summary>
+    Public Offen As Form
+
     Private WithEvents Antworter As Windows.Forms.Timer
     Private Antwort As DialogResult = DialogResult.OK
 
@@ -50,7 +53,7 @@ Public Module Hilfen
 
     Private Sub Antworter_Tick(sender As Object, e As EventArgs) Handles Antworter.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Modal Then
+            If f.Modal AndAlso f IsNot Offen Then
                 Dim Text As String = f.Text
                 ' Mono's MessageBox draws its message itself and keeps it in a private field.
                 Dim Nachricht = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

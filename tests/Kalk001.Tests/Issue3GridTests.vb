@@ -184,6 +184,7 @@ Public Class Issue3GridTests
         Dim Knoepfe() As RadioButton = {f9.RadioButton1, f9.RadioButton2, f9.RadioButton3}
         Knoepfe(Knopf - 1).Checked = True
         f9.Button1.PerformClick()
+        Assert.True(f9.IsDisposed)
 
         Assert.Equal({PRA1, PRA2, EP}, Block(f, 12, 11).Take(3))
         Assert.Equal(Name, f.DataGridView3.Columns(11).Name)
@@ -200,6 +201,16 @@ Public Class Issue3GridTests
 
         Assert.Equal(4, d.DataGridView1.Rows.Count)
         Assert.Equal({"Humus abtragen", "2,50", "1,10", "3,60"}, {d.DataGridView1.Rows(0).Cells(7).Value, d.DataGridView1.Rows(0).Cells(11).Value, d.DataGridView1.Rows(1).Cells(11).Value, d.DataGridView1.Rows(2).Cells(11).Value})
+
+        ' A VA02 price committed with Return reaches Form1, and the rebuilt grid takes the next one.
+        For Each Preis As String In {"10", "12"}
+            d.DataGridView1.CurrentCell = d.DataGridView1.Rows(0).Cells(13)
+            d.DataGridView1.BeginEdit(True)
+            d.DataGridView1.EditingControl.Text = Preis
+            d.DataGridView1.EditingControl.PreProcessMessage(Message.Create(d.DataGridView1.EditingControl.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+            Assert.Equal(Preis & ",00", f.DataGridView1.Rows(2).Cells(13).Value)
+        Next
+        Assert.True(d.Visible)
 
         d.TextBox2.Text = "glatt"
 

@@ -60,6 +60,8 @@ Public Class Issue3Tests
 
         Assert.Equal(Kurztext, Form4.TextBox6.Text)
         Assert.NotEqual("", Form4.RichTextBox1.Text.Trim)
+        Form4.OK_Button.PerformClick()
+        Assert.False(Form4.Visible)
     End Sub
 
 End Class

@@ -128,14 +128,27 @@ Public Class Issue7Tests
         Next
         f.DataGridView2.Columns(23).Visible = False
         Dim d As Dialog_Befehlseingabe = Kalk001.My.MyProject.Forms.Dialog_Befehlseingabe
-        d.Show()
-        d.TextBox1.Text = Befehl
-        d.OK_Button.PerformClick()
+        ' Shown as Form1 shows it, modal; whether OK closes it is read as the click returns.
+        Dim Geschlossen, BeimKlickGeschlossen As Boolean
+        AddHandler d.FormClosing, Sub() Geschlossen = True
+        Dim T As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler T.Tick, Sub()
+                               T.Dispose()
+                               d.TextBox1.Text = Befehl
+                               d.OK_Button.PerformClick()
+                               BeimKlickGeschlossen = Geschlossen
+                               If Not Geschlossen Then d.DialogResult = DialogResult.Cancel
+                           End Sub
+        Offen = d
+        T.Start()
+        d.ShowDialog()
+        Offen = Nothing
+        Assert.Equal(Befehl <> "Unsinn", BeimKlickGeschlossen)
         Select Case Befehl
             Case "Spalten_ausblenden" : Assert.False(f.DataGridView2.Columns(14).Visible)
             Case "Alle_Spalten_einblenden" : Assert.True(f.DataGridView2.Columns(23).Visible)
             Case "MIN_Summe" : Assert.Equal(100L, f.DataGridView3.Rows(0).Cells(7).Value)
-            Case Else : Assert.Contains("Unbekannter Befehl: Unsinn", Assert.Single(Meldungen)) : Assert.Equal(DialogResult.None, d.DialogResult)
+            Case Else : Assert.Contains("Unbekannter Befehl: Unsinn", Assert.Single(Meldungen))
         End Select
         SettingsSpaltenanzahl.Default.Reload()
     End Sub
