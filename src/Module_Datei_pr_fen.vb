@@ -43,7 +43,8 @@ Module Module_Datei_prüfen
             End If
             Zeilenzähler = Zeilenzähler + 1
         Loop Until Zeilenzähler > 5
-        ' With no match, AB2063 keeps its previous value and nothing is saved.
+        ' With no match, no format of an earlier list is left, so nothing is read.
+        My.Settings.AB2063 = Nothing
         SR14.Close()
     End Sub
 End Module

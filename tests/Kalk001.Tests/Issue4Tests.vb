@@ -121,6 +121,14 @@ Public Class Issue4Tests
         Dim f As Form1 = Oeffnen(Pfad)
         Assert.Contains(Meldungen, Function(m) m.StartsWith("Fehler beim Einlesen!"))
         Assert.Equal(0, f.DataGridView1.Rows.Count)
+
+        ' A text file opened after an A2063 project was unloaded is read by no format's reader.
+        File.WriteAllText(Pfad, "kein Projekt")
+        f = Oeffnen(Probe("a2063_2009_projekt.VD"))
+        f.ProjektEntladenToolStripMenuItem.PerformClick()
+        DateiWaehlen(Pfad)
+        f.ProjektÖffnenToolStripMenuItem.PerformClick()
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
     End Sub
 
     ''' <summary>
