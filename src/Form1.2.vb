@@ -60,7 +60,7 @@ Partial Public Class Form1
         Dialog_Ausgabe.SchreibenREGSET_Jahr(5, AccountsUser())
 
         TextDatei_schreiben_senden()
-        VorschauDruckbar(PrintPreviewDialog1)
+        VorschauDruckbar(PrintPreviewDialog1, PrintDocument1, PrintDocument2)
 
         Me.BackColor = SettingsColor.Default.Form1BackColor
         Me.MenuStrip1.BackColor = SettingsColor.Default.Form1MenuStripBackColor

@@ -19,14 +19,32 @@ Partial Public Class Form1
     ''' Mono's print preview has a print button that does nothing and leaves the document on its
     ''' preview controller. Here that button closes the preview with OK, so the caller's own
     ''' "= OK Then Print()" prints, and closing gives the document a printer controller again.
+    ''' Dokumente print through MonoDruck from the start, also without a preview.
     ''' .NET's preview has no ToolBar and is left as it is.
     ''' </summary>
-    Friend Shared Sub VorschauDruckbar(Vorschau As PrintPreviewDialog)
+    Friend Shared Sub VorschauDruckbar(Vorschau As PrintPreviewDialog, ParamArray Dokumente As PrintDocument())
         For Each Leiste As ToolBar In Vorschau.Controls.OfType(Of ToolBar)()
             AddHandler Leiste.ButtonClick, Sub(s, a) If Equals(a.Button.Tag, 0) Then Vorschau.DialogResult = DialogResult.OK
-            AddHandler Vorschau.FormClosed, Sub(s, a) Vorschau.Document.PrintController = New StandardPrintController()
+            AddHandler Vorschau.FormClosed, Sub(s, a) Vorschau.Document.PrintController = New MonoDruck()
+            Array.ForEach(Dokumente, Sub(d) d.PrintController = New MonoDruck())
         Next
     End Sub
+
+    ''' <summary>
+    ''' Mono's printer page places lines by PageUnit (1/100 inch) but text by the transform alone,
+    ''' in points, so text lands 100/72 times further out. Each page starts in points with a
+    ''' transform of 0.72 point per 1/100 inch: both then land where .NET puts them, and the fonts
+    ''' keep the preview's size.
+    ''' </summary>
+    Friend Class MonoDruck
+        Inherits StandardPrintController
+        Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
+            Dim g As Graphics = MyBase.OnStartPage(document, e)
+            g.PageUnit = GraphicsUnit.Point
+            g.Transform = New Matrix(0.72F, 0, 0, 0.72F, 0, 0)
+            Return g
+        End Function
+    End Class
 
     ''' <summary>
     ''' Draws the whole label sheet in one call. HasMorePages is never set, so it stays False and

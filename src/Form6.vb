@@ -45,7 +45,7 @@ Public Class Form6
         PageSetupDialog1.Document = PrintDocumentLV
         PrintDialog1.Document = PrintDocumentLV
         PrintPreviewDialog1.Document = PrintDocumentLV
-        Form1.VorschauDruckbar(PrintPreviewDialog1)
+        Form1.VorschauDruckbar(PrintPreviewDialog1, PrintDocumentLV)
 
         ' Label2 has no designer text, so it stays blank when no printer is stored.
         If My.Settings.Druckerauswahl <> "" Then Label2.Text = My.Settings.Druckerauswahl
@@ -234,8 +234,9 @@ Handles PrintDocumentLV.EndPrint
         Dim dgr As Graphics = e.Graphics
         ' From here on every coordinate and the pen width are in millimetres: a scale from the
         ' page's 1/100 inch, not PageUnit, which Mono's DrawString ignores when it places text.
-        ' The scale enlarges the fonts as well, so their point sizes are taken times 0.254.
-        dgr.Transform = New Drawing2D.Matrix(100 / 25.4F, 0, 0, 100 / 25.4F, 0, 0)
+        ' The scale enlarges the fonts as well, so their point sizes are taken times 0.254. It
+        ' is added to the page's own transform, which Mono's printer page has (Form1.MonoDruck).
+        dgr.MultiplyTransform(New Drawing2D.Matrix(100 / 25.4F, 0, 0, 100 / 25.4F, 0, 0))
         Dim Schrift As New System.Drawing.Font("Arial", 8 * 0.254F)
         Dim SchriftFett As New System.Drawing.Font("Arial", 8 * 0.254F, FontStyle.Bold)
         Dim SchriftGross As New System.Drawing.Font("Arial", 12 * 0.254F, FontStyle.Bold)
