@@ -67,11 +67,24 @@ Public Class Issue8Tests
         Assert.Equal(Seiten, Bilder.Count)
         Assert.Equal(Farben.Select(Function(c) c.ToArgb.ToString("X")), Band)
         Assert.True(Enumerable.Range(0, 400).Any(Function(x) Enumerable.Range(0, 300).Any(Function(y) Bilder(0).GetPixel(2 * x, 2 * y).ToArgb = Color.LightGray.ToArgb)))
+
+        ' Printed, every page carries "Seite:" at its right edge, as the preview does. Mono prints
+        ' Form6's small letters spaced, so the spaces are dropped.
+        Dim F6Druck As Form6 = Kalk001.My.MyProject.Forms.Form6
+        AddHandler F6Druck.Shown, Sub()
+                                      F6Druck.CheckBox1.Checked = NurSummen
+                                      F6Druck.DruckStart()
+                                  End Sub
+        Dim Gedruckt As String() = GedrucktePdfSeiten(Sub() f.ProjektDruckenToolStripMenuItem.PerformClick())
+        Kalk001.My.MyProject.Forms.Form6 = Nothing
+        Assert.Equal(Seiten, Gedruckt.Count(Function(t) t.Replace(" ", "").Contains("Seite:")))
     End Sub
 
     <Fact>
     Public Sub Etiketten_VorschauUndEineSeiteMitVariantenUndSummen()
         Dim f As Form1 = Projekt()
+        ' A price for VA03 fills the third label column, at the right edge of the sheet.
+        f.DataGridView3.Rows(0).Cells(14).Value = "1.234,56"
         Dim Seiten As String() = GedrucktePdfSeiten(Sub() f.EtikettendruckToolStripMenuItem.PerformClick())
 
         Assert.Single(Meldungen)
@@ -80,6 +93,7 @@ Public Class Issue8Tests
         Assert.Contains("4.725,85", Seiten(0))
         Assert.Contains("Angebot Ma", Seiten(0))
         Assert.Contains("4.880,00", Seiten(0))
+        Assert.Contains("1.234,56", Seiten(0))
     End Sub
 
     <Fact>
@@ -99,6 +113,7 @@ Public Class Issue8Tests
         Assert.Contains("Angebot Hu", Seiten(0))
         Assert.Contains("4.725,85", Seiten(0))
         Assert.Contains("4.880,00", Seiten(0))
+        Assert.Contains("542,22 %", Seiten(0))
     End Sub
 
     <Fact>
