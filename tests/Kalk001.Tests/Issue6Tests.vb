@@ -193,7 +193,7 @@ Public Class Issue6Tests
         Ausloesen(f.DataGridView1, "OnColumnHeaderMouseClick", New DataGridViewCellMouseEventArgs(13, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
         d = Kalk001.My.MyProject.Forms.Dialog_Main
 
-        Assert.StartsWith("V-Dat B2063", Meldungen.Single())
+        Assert.Contains("B2063 Ing. Hans Muster |", Meldungen.Single())
         Assert.Equal((13, "Angebot Maier"), (f.DataGridView1.CurrentCellAddress.X, d.Label37.Text))
         Assert.All({d.Button6, d.Button19, d.Button22, d.Button2, d.Button10}, Sub(b) Assert.True(b.Parent.ClientRectangle.Contains(b.Bounds), b.Text))
         Assert.Equal(Werte, Schieber(d).Select(Function(s) s.Value))

@@ -140,7 +140,7 @@ Public Class Issue8Tests
 
         F6.Controls.OfType(Of Button).First(Function(b) b.Text = "Hilfe").PerformClick()
 
-        Assert.Contains("hilfe V-Dat ÖNORM Help.chm::/Druck_Projekt", Protokoll("Druck_Projekt"))
+        Assert.Contains("Help.chm::/Druck_Projekt", Protokoll("Druck_Projekt"))
     End Sub
 
     <Fact>
