@@ -96,8 +96,8 @@ Partial Public Class Dialog_Main
     End Sub
 
     Private Sub HScrollBar18_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar18.Scroll
-        Label80.Text = HScrollBar18.Value.ToString
         RadioButton36.Checked = True
+        Label80.Text = e.NewValue.ToString
         HScrollBar19.Value = 1
         Label81.Text = "1"
     End Sub
@@ -105,11 +105,11 @@ Partial Public Class Dialog_Main
     ''' <summary>
     ''' Setting a scroll bar's Value in code does not raise Scroll, so these paired handlers do not
     ''' call each other. Checking RadioButton36 raises RadioButton36_CheckedChanged only if it was
-    ''' unchecked. That handler then resets HScrollBar18 and Label80 to 1 again.
+    ''' unchecked. That handler resets HScrollBar18 and Label80 to 1, so the label is written after it.
     ''' </summary>
     Private Sub HScrollBar19_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar19.Scroll
-        Label81.Text = HScrollBar19.Value.ToString
         RadioButton34.Checked = True
+        Label81.Text = e.NewValue.ToString
         HScrollBar18.Value = 1
         Label80.Text = "1"
     End Sub
@@ -194,9 +194,9 @@ Partial Public Class Dialog_Main
         HScrollBar2.Value = 90
         HScrollBar3.Value = 90
         HScrollBar4.Value = 120
-        TextBox65.Text = "300"
+        TextBox65.Text = "250"
         TextBox64.Text = "90"
-        TextBox63.Text = "200"
+        TextBox63.Text = "250"
         TextBox62.Text = "80"
         HScrollBar25.Value = 250
         HScrollBar24.Value = 90
