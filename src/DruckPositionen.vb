@@ -415,13 +415,21 @@ Public Class DruckPositionen
                 ' Like compares case-sensitively under the default binary compare, as Label2 tells
                 ' the user. Characters such as ?, # or [ typed by the user act as Like wildcards,
                 ' not literal text.
-                Suche1 = Row.Cells(7).Value Like "*" + SuchStr1 + "*"
+                Try
+                    Suche1 = Row.Cells(7).Value Like "*" + SuchStr1 + "*"
+                Catch ex As ArgumentException
+                    Suche1 = False
+                End Try
             Else
                 Suche1 = False
             End If
             ' An empty second field gives the pattern "**", which matches everything, so the
             ' second term is optional.
-            Suche2 = Suche1 And (Row.Cells(7).Value Like "*" + SuchStr2 + "*")
+            Try
+                Suche2 = Suche1 And (Row.Cells(7).Value Like "*" + SuchStr2 + "*")
+            Catch ex As ArgumentException
+                Suche2 = False
+            End Try
 
             If Suche2 Then
 
@@ -667,6 +675,7 @@ Public Class DruckPositionen
         If CellVal = DataGridView1.CurrentCell.Value Then Exit Sub
         Call CALC_Suche()
 
+        Me.BeginInvoke(New MethodInvoker(Sub()
         ' Basis EP of the edited item, read from the EP row (+2) of its block in column 11.
         Dim Basiswert As Single = CSng(DataGridView1.Rows(PosNRRowInd_Suche(e.RowIndex) + 2).Cells(11).Value)
         If e.ColumnIndex = 11 Then
@@ -674,16 +683,17 @@ Public Class DruckPositionen
                 ' After a Basis edit, writes each variant's EP as a percentage of the Basis EP,
                 ' e.g. 24,00 / 16,00 * 100 = 150,00.
                 For I As Integer = 12 To 23
-                    DataGridView1.Rows(PosNRRowInd_Suche(e.RowIndex) + 4).Cells(I).Value = FormatNumber(DataGridView1.Rows(PosNRRowInd_Suche(e.RowIndex) + 2).Cells(I).Value / Basiswert * 100, 2, , , TriState.True)
+                    DataGridView1.Rows(PosNRRowInd_Suche(e.RowIndex) + 3).Cells(I).Value = FormatNumber(DataGridView1.Rows(PosNRRowInd_Suche(e.RowIndex) + 2).Cells(I).Value / Basiswert * 100, 2, , , TriState.True)
                 Next
             Else
                 ' With a Basis EP of zero, every percentage is set to 0,00 instead of dividing.
                 For I As Integer = 12 To 23
-                    DataGridView1.Rows(PosNRRowInd_Suche(e.RowIndex) + 4).Cells(I).Value = FormatNumber(0, 2, , , TriState.True)
+                    DataGridView1.Rows(PosNRRowInd_Suche(e.RowIndex) + 3).Cells(I).Value = FormatNumber(0, 2, , , TriState.True)
                 Next
             End If
             DataGridView1.Refresh()
         End If
+                                         End Sub))
     End Sub
 
     ''' <summary>
@@ -857,10 +867,12 @@ Public Class DruckPositionen
         Me.SuspendLayout()
         ' The grid is rebuilt from Form1 so that it shows the values after the recalculation. Row
         ' indices stay the same as long as the search text is unchanged.
-        DataGridView1.Rows.Clear()
-        Suche(TextBox1.Text, TextBox2.Text)
-        ' Selects the row below the edited cell in the same column.
-        DataGridView1.Rows(RowIndZuvor + 1).Cells(ColIndZuvor).Selected = True
+        Me.BeginInvoke(New MethodInvoker(Sub()
+                                             DataGridView1.Rows.Clear()
+                                             Suche(TextBox1.Text, TextBox2.Text)
+                                             ' Selects the row below the edited cell in the same column.
+                                             DataGridView1.Rows(RowIndZuvor + 1).Cells(ColIndZuvor).Selected = True
+                                         End Sub))
         Me.ResumeLayout()
     End Sub
 
@@ -938,7 +950,7 @@ Public Class DruckPositionen
             e.CellStyle.ForeColor = Color.Black
         End If
 
-        If e.Value.ToString = "x" Then
+        If CStr(e.Value) = "x" Then
             e.CellStyle.Font = New Font(SettingsFont.Default.Grid1FontEP, FontStyle.Regular)
         End If
 
