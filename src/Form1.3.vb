@@ -19,7 +19,7 @@ Partial Public Class Form1
         If DataGridView2.Rows.Count = Nothing Then Exit Sub
         ' Column 10 holds the row type. "Summe" rows jump to the matching group in DataGridView1,
         ' and "Netto" rows only change the column.
-        If DataGridView2.CurrentRow.Cells(10).Value = "Summe" Then
+        If e.ColumnIndex >= 0 AndAlso DataGridView2.CurrentRow.Cells(10).Value = "Summe" Then
             Dim HG1, OG1, LG1 As String
             HG1 = DataGridView2.CurrentRow.Cells(1).Value
             OG1 = DataGridView2.CurrentRow.Cells(2).Value
@@ -91,7 +91,7 @@ Partial Public Class Form1
 
         ' For Netto rows DataGridView1 keeps its current row and only takes over the clicked
         ' column.
-        If DataGridView2.CurrentRow.Cells(10).Value = "Netto" Then
+        If e.ColumnIndex >= 0 AndAlso DataGridView2.CurrentRow.Cells(10).Value = "Netto" Then
             DataGridView1.CurrentCell = DataGridView1.CurrentRow.Cells(e.ColumnIndex)
         End If
 
@@ -221,7 +221,7 @@ Partial Public Class Form1
         If DataGridView1.Rows.Count = Nothing Then Exit Sub
         ' The literal is exactly 31 characters long, so Mid(…, 1, 31) tests for it as a prefix.
         ' The toggle then writes to the cell to the right, which must exist.
-        If Mid(DataGridView1.CurrentCell.Value, 1, 31) = "Mehrfachposition Basis Nummer =" Then
+        If e.RowIndex >= 0 AndAlso Mid(DataGridView1.CurrentCell.Value, 1, 31) = "Mehrfachposition Basis Nummer =" Then
 
             ' "NEIN" switches back to empty with the normal grid color. Any other value, including
             ' empty, becomes "NEIN" with the basis color.
@@ -380,7 +380,7 @@ Partial Public Class Form1
 
         For I = 1 To 5
 
-            Zeile = log.ReadLine()
+            If I > 1 Then Zeile = log.ReadLine()
             If Zeile Is Nothing Then Exit For
 
             ' B2063 is chosen only when all five tested lines are exactly 88 characters long,
@@ -431,6 +431,7 @@ Partial Public Class Form1
             End If
 
         Next I
+        log.Close()
 
     End Sub
 
