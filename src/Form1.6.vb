@@ -350,6 +350,7 @@ Partial Public Class Form1
         p10B.Dispose()
         p12.Dispose()
         p14B.Dispose()
+        sfR.Dispose()
 
     End Sub
 
