@@ -93,7 +93,7 @@ Partial Public Class Form1
         End If
 
         ' A cell holding exactly "x" uses the EP font in every column.
-        If e.Value.ToString = "x" Then
+        If CStr(e.Value) = "x" Then
             e.CellStyle.Font = New Font(SettingsFont.Default.Grid1FontEP, FontStyle.Regular)
         End If
 
