@@ -83,6 +83,7 @@ Module Module_Projekt_öffnen_B2063
         ' second loop raises the value 101 times, so it never passes the maximum.
         Form1.ToolStripProgressBar1.Maximum = intcount + 1
         Dim objReader1 = New System.IO.StreamReader(FileNameProjekt, enc)
+        Try
         Do
             Line = objReader1.ReadLine()
             Form1.ToolStripProgressBar1.Value = Form1.ToolStripProgressBar1.Value + 1
@@ -90,9 +91,11 @@ Module Module_Projekt_öffnen_B2063
             If Line Is Nothing Then Exit Do
             PRO_StrgLesen(Line)
         Loop
+        Finally
         objReader1.Close()
         ' Datei schließen
         objReader.Close()
+        End Try
         ' If the file has no S records, no grid rows are added. Everything is then cleared and
         ' loading stops.
         If Form1.DataGridView1.Rows.Count = 0 Then
