@@ -209,6 +209,7 @@ Handles PrintDocumentLV.EndPrint
         End If
 
         PrintDocumentLV.Print()
+        Form1.ResumeLayout()
         Me.Close()
 
     End Sub
@@ -514,10 +515,10 @@ Handles PrintDocumentLV.EndPrint
                 Next
 
 
-                ' Once iLVn reaches RowsLV - 5 the position pages end. The GoTo skips the totals
+                ' Once iLVn passes RowsLV - 5 the position pages end. The GoTo skips the totals
                 ' section on this page, so the totals start on a fresh page. Druckende stays
                 ' False, so HasMorePages is still set to True.
-                If iLVn >= RowsLV - 5 Then
+                If iLVn > RowsLV - 5 Then
                     Sy = 7
                     Seite += 1
                     DruckSUEnde = False
@@ -715,7 +716,7 @@ Handles PrintDocumentLV.EndPrint
                 ' The end of the totals ends the whole document. With one or no DataGridView2
                 ' rows, RowsSU - 2 is negative, so this first totals page, holding only its
                 ' header, is also the last page.
-                If iSUn >= RowsSU - 2 Then
+                If iSUn > RowsSU - 2 Then
                     Sy = 7
                     DruckSUEnde = False
                     DruckLVEnde = True
