@@ -144,7 +144,9 @@ Module Module_Billigstpreis
             Next
 
             ' The mean is rounded to two decimals before it is split.
-            Preis = FormatNumber(k2 / i2, 2,,, True)
+            If i2 > 0 Then
+                Preis = FormatNumber(k2 / i2, 2,,, True)
+            End If
 
             Form1.DataGridView1.Rows(i - 2).Cells(11).Value = FormatNumber(Preis * Proz1, 2, , , True)
             Form1.DataGridView1.Rows(i - 1).Cells(11).Value = FormatNumber(Preis * Proz2, 2, , , True)
