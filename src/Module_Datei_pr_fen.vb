@@ -11,7 +11,7 @@ Module Module_Datei_prüfen
         Zeilenzähler = 0
         Zeilenzähler = 1
         Do
-            Zeilen_Ergebnis = SR14.ReadLine
+            If Zeilenzähler > 1 Then Zeilen_Ergebnis = SR14.ReadLine
             If Zeilen_Ergebnis Is Nothing Then Exit Do
             If Len(Zeilen_Ergebnis) = 376 Then
                 Zeichenzähler = Zeichenzähler + 1
