@@ -12,13 +12,13 @@ Module Module_E_Mail
     End If
 
     If Not Subject = "" Then
-      sMail = sMail & "?subject=" & Subject
+      sMail = sMail & "?subject=" & Uri.EscapeDataString(Subject)
     End If
 
     If Not Body = "" Then
       ' Only the first query parameter gets "?", so a body after a subject joins with "&".
       sMail = sMail & IIf(Subject = "", "?", "&")
-      sMail = sMail & "body=" & Body
+      sMail = sMail & "body=" & Uri.EscapeDataString(Body)
     End If
 
     Try
