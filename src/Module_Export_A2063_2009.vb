@@ -229,7 +229,7 @@ Module Module_Export_A2063_2009
     ''' set, as Export_A2063_2009 does before calling.
     ''' </summary>
     Public Sub Lesen(ByVal FileName_Temp As String, ByVal G As String)
-        Dim SummeVA As Single = 0
+        Dim SummeVA As Double = 0
         Dim CellZeile As Integer = 0
         Dim C As Integer = Form1.DataGridView1.CurrentCellAddress.X
         Dim Column_Name As String = Form1.DataGridView1.Columns(C).Name
@@ -243,6 +243,23 @@ Module Module_Export_A2063_2009
             xel.Descendants(XName.Get("VANamen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Remove()
             xel.Descendants(XName.Get("VAPreise", "http://www.oenorm.at/schema/A2063/2009-06-01")).Remove()
         Next
+        ' Nothing converts to 0 for an Integer, so this block runs when the tender element has at
+        ' least one child.
+        If Not xDoc...<ausschreibungs-lv>.Elements.Count = Nothing Then
+            Dim xAusschreib As XElement = xDoc...<ausschreibungs-lv>(0)
+            Dim xAngebot As XElement = <angebots-lv></angebots-lv>
+            ' The query is deferred, so Add must run before the tender element is removed;
+            ' afterwards it would find nothing.
+            Dim bRootChildren As IEnumerable(Of XElement) = xDoc...<ausschreibungs-lv>.Elements
+            ' Add copies children that already have a parent, so the originals go away with the
+            ' removed tender element.
+            xAngebot.Add(bRootChildren)
+            xAusschreib.Remove()
+            ' The offer is appended as the last child of the onlv root. First throws if the root
+            ' is not an onlv element in the A2063 namespace.
+            xDoc.<onlv>.First.Add(xAngebot)
+            xDoc...<angebots-lv>.Attributes.Remove()
+        End If
         ' These header values are set on the first match only and only if it exists.
         xDoc...<dateiname>.Value = "Angebot.onlv"
         xDoc...<programmsystem>.Value = "Kalkulation"
@@ -256,9 +273,8 @@ Module Module_Export_A2063_2009
         xDoc...<lv-summe>.<summe-inkl-na>.<preisanteil1>.Value = "0.00"
         xDoc...<lv-summe>.<summe-inkl-na>.<preisanteil2>.Value = "0.00"
         xDoc...<lv-summe>.<summe-inkl-na>.<gesamt>.Value = "0.00"
-        ' The angebots-lv paths here, in the loop below and in the bidder block only match a file
-        ' that already has that element. A tender file only receives it in the rename step further
-        ' down.
+        ' The angebots-lv paths here, in the loop below and in the bidder block also reach a tender
+        ' file, which has received that element in the step above.
         xDoc...<angebots-lv>.<summenormalausfuehrung>.<summe-des-lv>.Value = "0.00"
         xDoc...<angebots-lv>.<summenormalausfuehrung>.<summe-nachlaesse>.Value = "0.00"
         xDoc...<angebots-lv>.<summenormalausfuehrung>.<gesamtpreis>.Value = "0.00"
@@ -304,24 +320,6 @@ Module Module_Export_A2063_2009
         xDoc...<angebots-lv>.<kenndaten>.<bieter_auftragnehmer>.<firma>.<kommunikation>.<adresse>.<plz>.Value = "_PLZ"
         xDoc...<angebots-lv>.<kenndaten>.<bieter_auftragnehmer>.<firma>.<kommunikation>.<adresse>.<land>.Value = "AUT"
         xDoc...<angebots-lv>.<kenndaten>.<bieter_auftragnehmer>.<firma>.<kommunikation>.<email>.Value = "_email"
-
-        ' Nothing converts to 0 for an Integer, so this block runs when the tender element has at
-        ' least one child.
-        If Not xDoc...<ausschreibungs-lv>.Elements.Count = Nothing Then
-            Dim xAusschreib As XElement = xDoc...<ausschreibungs-lv>(0)
-            Dim xAngebot As XElement = <angebots-lv></angebots-lv>
-            ' The query is deferred, so Add must run before the tender element is removed;
-            ' afterwards it would find nothing.
-            Dim bRootChildren As IEnumerable(Of XElement) = xDoc...<ausschreibungs-lv>.Elements
-            ' Add copies children that already have a parent, so the originals go away with the
-            ' removed tender element.
-            xAngebot.Add(bRootChildren)
-            xAusschreib.Remove()
-            ' The offer is appended as the last child of the onlv root. First throws if the root
-            ' is not an onlv element in the A2063 namespace.
-            xDoc.<onlv>.First.Add(xAngebot)
-            xDoc...<angebots-lv>.Attributes.Remove()
-        End If
 
         ' Value on an empty axis result returns Nothing, and that is what gets stored in the
         ' settings.
