@@ -153,7 +153,7 @@ Module Module_Export_A2063_2015
     ''' assumes the grid rows follow the XML position order.
     ''' </summary>
     Sub Lesen(ByVal FileName_Temp As String, ByVal G As String)
-        Dim EndsummeNetto As Single = 0
+        Dim EndsummeNetto As Double = 0
         Dim zeile As Integer = 0
         Dim Spalte As Integer = Form1.DataGridView1.CurrentCellAddress.X
         Dim nameSpalte As String = Form1.DataGridView1.Columns(Spalte).Name
@@ -171,6 +171,33 @@ Module Module_Export_A2063_2015
             positionen.Descendants(XName.Get("VANamen", "http://www.oenorm.at/schema/A2063/2015-07-15")).Remove()
             positionen.Descendants(XName.Get("VAPreise", "http://www.oenorm.at/schema/A2063/2015-07-15")).Remove()
         Next
+        'Hier AUSSCHREIBUNGS-LV nach vorne schieben
+        If xdoc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements().Count <> 0 Then
+            Dim AlterKnoten As XElement
+            Dim NewElement As XElement
+            Dim NewNodes As XElement
+
+            AlterKnoten = xdoc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2015-07-15"))(0)
+
+            ' The namespace comes from the XName, not from the xmlns attribute. Removing that
+            ' attribute later leaves the element in the A2063 namespace.
+            NewElement = New XElement(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2015-07-15"), "")
+            NewElement.Add(New XAttribute(XName.Get("xmlns", ""), "http://www.oenorm.at/schema/A2063/2015-07-15"))
+            NewNodes = NewElement
+            ' Add copies elements that still have a parent. This copy must happen before
+            ' AlterKnoten.Remove(), because once the tender section is removed the query finds
+            ' nothing to move.
+            NewNodes.Add(xdoc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements())
+            AlterKnoten.Remove()
+
+            ' The new section is appended as the last child of the onlv root. First throws if the
+            ' root is not an onlv element in the A2063 2015 namespace.
+            xdoc.Elements(XName.Get("onlv", "http://www.oenorm.at/schema/A2063/2015-07-15")).First.Add(NewNodes)
+
+            ' This strips every attribute from every angebots-lv in the document, including any
+            ' section that existed before the move.
+            xdoc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Attributes.Remove()
+        End If
         'Änderungen durchführen
         xdoc.Descendants(XName.Get("dateiname", "http://www.oenorm.at/schema/A2063/2015-07-15")).Value = "Angebot.onlv"
         xdoc.Descendants(XName.Get("programmsystem", "http://www.oenorm.at/schema/A2063/2015-07-15")).Value = "Kalkulation"
@@ -224,33 +251,6 @@ Module Module_Export_A2063_2015
         xdoc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("kenndaten", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("bieter_auftragnehmer", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("firma", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("kommunikation", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("adresse", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("land", "http://www.oenorm.at/schema/A2063/2015-07-15")).Value = "AUT"
         xdoc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("kenndaten", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("bieter_auftragnehmer", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("firma", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("kommunikation", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("email", "http://www.oenorm.at/schema/A2063/2015-07-15")).Value = "_email"
 
-        'Hier AUSSCHREIBUNGS-LV nach vorne schieben
-        If xdoc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements().Count <> 0 Then
-            Dim AlterKnoten As XElement
-            Dim NewElement As XElement
-            Dim NewNodes As XElement
-
-            AlterKnoten = xdoc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2015-07-15"))(0)
-
-            ' The namespace comes from the XName, not from the xmlns attribute. Removing that
-            ' attribute later leaves the element in the A2063 namespace.
-            NewElement = New XElement(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2015-07-15"), "")
-            NewElement.Add(New XAttribute(XName.Get("xmlns", ""), "http://www.oenorm.at/schema/A2063/2015-07-15"))
-            NewNodes = NewElement
-            ' Add copies elements that still have a parent. This copy must happen before
-            ' AlterKnoten.Remove(), because once the tender section is removed the query finds
-            ' nothing to move.
-            NewNodes.Add(xdoc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements())
-            AlterKnoten.Remove()
-
-            ' The new section is appended as the last child of the onlv root. First throws if the
-            ' root is not an onlv element in the A2063 2015 namespace.
-            xdoc.Elements(XName.Get("onlv", "http://www.oenorm.at/schema/A2063/2015-07-15")).First.Add(NewNodes)
-
-            ' This strips every attribute from every angebots-lv in the document, including any
-            ' section that existed before the move.
-            xdoc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2015-07-15")).Attributes.Remove()
-        End If
         'Projektname und Auftraggeber übernehmen
         Projektname = xdoc.Descendants(XName.Get("kenndaten", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("vorhaben", "http://www.oenorm.at/schema/A2063/2015-07-15")).Value
         Auftraggeber = xdoc.Descendants(XName.Get("auftraggeber", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("firma", "http://www.oenorm.at/schema/A2063/2015-07-15")).Elements(XName.Get("name", "http://www.oenorm.at/schema/A2063/2015-07-15")).Value
