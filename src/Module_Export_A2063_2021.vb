@@ -155,9 +155,8 @@ Module Module_Export_A2063_2021
     ''' value prices nothing and saves the file with zeroed totals.
     ''' </summary>
     Public Sub Lesen(FileName_Temp As String, ByVal G As String) ' G=Gliederungsstufe
-        ' Single keeps about seven significant digits, so a total such as 1234567.89 is shown
-        ' rounded.
-        Dim Ausgabesumme As Single = 0
+        ' Double keeps the cents of large totals such as 1234567.89.
+        Dim Ausgabesumme As Double = 0
         Dim ZeileSumme As Integer = 0
         ' Read from the current cell as in Export_A2063_2021. Both use the same column as long as
         ' the selection is unchanged.
@@ -186,6 +185,31 @@ Module Module_Export_A2063_2021
         Next
 
 
+        'Wenn ausschreibungs-lv vorhanden : AKTUELLE LISTE IMMER IN ON_A2063
+        Dim tg As XElement
+        ' The conversion must come before the price loops. Those loops search the whole document,
+        ' so the moved content is what gets priced.
+        If doc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements.Count <> 0 Then
+            Dim al As XElement = doc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2021-03-01"))(0)
+            Dim aus As XElement
+            tg = New XElement(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01"))
+            tg.Add("")
+            tg.Add(New XAttribute("xmlns", "http://www.oenorm.at/schema/A2063/2021-03-01"))
+            aus = tg
+
+            ' The children already have a parent, so Add places copies in the new element. The
+            ' originals go with the first ausschreibungs-lv below; only that first one is removed.
+            aus.Add(doc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements)
+            al.Remove()
+
+            ' First throws if the root is not onlv in the 2021 namespace. The new angebots-lv
+            ' becomes the last child of the root.
+            doc.Elements(XName.Get("onlv", "http://www.oenorm.at/schema/A2063/2021-03-01")).First().Add(aus)
+            ' Removes all attributes of every angebots-lv, the added xmlns included, so the
+            ' default namespace of the root applies.
+            doc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Attributes.Remove()
+        End If
+
         ' Sets only the first matching element; if none exists, nothing changes.
         doc.Descendants(XName.Get("dateiname", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "Angebot.onlv"
         doc.Descendants(XName.Get("programmsystem", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "Kalkulation"
@@ -200,9 +224,9 @@ Module Module_Export_A2063_2021
         doc.Descendants(XName.Get("lv-summe", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("summe-inkl-na", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("preisanteil2", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "0.00"
         doc.Descendants(XName.Get("lv-summe", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("summe-inkl-na", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("gesamt", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "0.00"
 
-        ' These run before the ausschreibungs-lv conversion below, so they only reach an
-        ' angebots-lv already present in the loaded file. Each sets the first match only, and a
-        ' missing path changes nothing.
+        ' These run after the ausschreibungs-lv conversion above, so they also reach the
+        ' angebots-lv of a tender file. Each sets the first match only, and a missing path changes
+        ' nothing.
         doc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("summenormalausfuehrung", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("summe-des-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "0.00"
         doc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("summenormalausfuehrung", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("summe-nachlaesse", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "0.00"
         doc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("summenormalausfuehrung", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("gesamtpreis", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "0.00"
@@ -243,30 +267,6 @@ Module Module_Export_A2063_2021
         doc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("kenndaten", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("bieter_auftragnehmer", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("firma", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("kommunikation", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements(XName.Get("email", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value = "_email"
 
 
-        'Wenn ausschreibungs-lv vorhanden : AKTUELLE LISTE IMMER IN ON_A2063
-        Dim tg As XElement
-        ' The conversion must come before the price loops. Those loops search the whole document,
-        ' so the moved content is what gets priced.
-        If doc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements.Count <> 0 Then
-            Dim al As XElement = doc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2021-03-01"))(0)
-            Dim aus As XElement
-            tg = New XElement(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01"))
-            tg.Add("")
-            tg.Add(New XAttribute("xmlns", "http://www.oenorm.at/schema/A2063/2021-03-01"))
-            aus = tg
-
-            ' The children already have a parent, so Add places copies in the new element. The
-            ' originals go with the first ausschreibungs-lv below; only that first one is removed.
-            aus.Add(doc.Descendants(XName.Get("ausschreibungs-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Elements)
-            al.Remove()
-
-            ' First throws if the root is not onlv in the 2021 namespace. The new angebots-lv
-            ' becomes the last child of the root.
-            doc.Elements(XName.Get("onlv", "http://www.oenorm.at/schema/A2063/2021-03-01")).First().Add(aus)
-            ' Removes all attributes of every angebots-lv, the added xmlns included, so the
-            ' default namespace of the root applies.
-            doc.Descendants(XName.Get("angebots-lv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Attributes.Remove()
-        End If
 
 
         ' A missing element gives Nothing, which is then stored in the settings.
