@@ -13,7 +13,6 @@ Module Module_Generieren_A2063_2021
         With Form1.OpenFileDialog1
             .Title = "Bitte Datei im Format ÖNORM A2063 / 2021 auswählen:"
             ' A single filter entry whose patterns include *.*, so any file can be chosen.
-            ' XDocument.Load throws on a file that is not well-formed XML.
             .Filter = "ÖNORM A2063 *.onlv, *.* |*.onlv; *.VD; *.*"
         End With
         If Form1.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
@@ -29,7 +28,12 @@ Module Module_Generieren_A2063_2021
         Dialog_Main.Update()
         Dim b As Boolean = False, c As Boolean = False
         Dim xDocument As New XDocument
-        xDocument = XDocument.Load(FileNameImport)
+        Try
+            xDocument = XDocument.Load(FileNameImport)
+        Catch ex As System.Xml.XmlException
+            Dialog_Main.Label159.Text = ""
+            Exit Sub
+        End Try
         ' XDocument here is the local xDocument, since VB names are not case-sensitive, so the
         ' check runs on the loaded file. Value on a sequence gives the first match's text, or
         ' Nothing when there is none. A String compared with Nothing is also true for "", so an
