@@ -69,7 +69,7 @@ Module Module_Generieren_B2063
         ' start.
         Dim objReader As New System.IO.StreamReader(FileName, EnCod)
 
-
+        Try
         Do
             NewLine = objReader.ReadLine
             '_________________________________________________________________________________________
@@ -137,7 +137,9 @@ Module Module_Generieren_B2063
                         ' This mode ignores the item keys for locating rows: the n-th price record
                         ' is only tried against the n-th six-row grid block. The file order must
                         ' therefore match the grid order.
-                        Call Vergleich_LV(LG, Pos, Z, W, Kurztext, EH, PRA1, PRA2, CellColInd, i)                      'LV Vergleich ÖN B2063
+                        If i + 4 < Form1.DataGridView1.Rows.Count Then
+                            Call Vergleich_LV(LG, Pos, Z, W, Kurztext, EH, PRA1, PRA2, CellColInd, i)                      'LV Vergleich ÖN B2063
+                        End If
                         i = i + 6
                     End If
 
@@ -146,8 +148,10 @@ Module Module_Generieren_B2063
 
             End Select
         Loop
-        objReader.Close()
-        objReader01.Close()
+        Finally
+            objReader.Close()
+            objReader01.Close()
+        End Try
 
         ''########### Variablen Reset
         PRA1 = ""
