@@ -138,6 +138,7 @@ Module Module_Import_Basis_A2063_2015
         Dim Temp = My.Computer.FileSystem.SpecialDirectories.Temp
 
         LfdPosNr = 0
+        ZeilenXML = 0
 
         Form1.ToolStripProgressBar1.Value = Nothing
         Form1.ToolStripProgressBar1.Visible = True
@@ -177,6 +178,7 @@ Module Module_Import_Basis_A2063_2015
         ' The validating read happens in this loop. Schema messages reach ValidationCallBack while
         ' it runs, so the AB2063 check further down must stay after it. A file that is not
         ' well-formed XML throws from Read instead of reaching the callback.
+        Try
         Do While (reader.Read())
             ' Read also stops on end tags, and an end tag carries the same Name. A non-empty
             ' folgeposition or ungeteilteposition therefore counts twice. The count is only used
@@ -185,8 +187,11 @@ Module Module_Import_Basis_A2063_2015
             If reader.Name = "on:folgeposition" Then ZeilenXML += 1
             If reader.Name = "folgeposition" Then ZeilenXML += 1
             If reader.Name = "ungeteilteposition" Then ZeilenXML += 1
+            If reader.Name = "on:ungeteilteposition" Then ZeilenXML += 1
         Loop
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         Dim xDoc As New XDocument
 
