@@ -1,7 +1,8 @@
 Module Module_Import_Basis_A2063_2021
     ''' <summary>
     ''' These fields live at module level, so they keep their values between positions, between
-    ''' calls to Lesen and between imports. The group loops rely on this: a position takes whatever
+    ''' calls to Lesen and, except HG, OG and ZeilenXML, between imports. The group loops rely on
+    ''' this: a position takes whatever
     ''' HG, OG, LG, ULG and GRundtextNR were last set to.
     ''' </summary>
     Dim LfdPosNr As Integer = 0
@@ -108,6 +109,7 @@ Module Module_Import_Basis_A2063_2021
         Dim TEMP_Ordner As String = My.Computer.FileSystem.SpecialDirectories.Temp
         ' The progress bar value is reset here because Lesen only ever increments it.
         LfdPosNr = 0
+        ZeilenXML = 0
         Form1.ToolStripProgressBar1.Value = 0
         Form1.ToolStripProgressBar1.Visible = True
         Form1.ToolStripStatusLabel12.Text = "Basis-Datei wird gelesen, bitte warten.."
@@ -141,14 +143,18 @@ Module Module_Import_Basis_A2063_2021
         ' Read visits end tags as well as start tags, and both carry the same Name. A non-empty
         ' element therefore adds 2 here: 50 folgeposition elements raise ZeilenXML by 100. Lesen
         ' adds 1 to the progress bar per written row, so the bar stays well below its maximum.
+        Try
         While tempReader.Read()
             ' Name includes the prefix. Only the prefix "on:" and the unprefixed form are counted;
             ' positions under any other prefix do not count.
             If tempReader.Name = "on:folgeposition" Then ZeilenXML += 1
             If tempReader.Name = "folgeposition" Then ZeilenXML += 1
             If tempReader.Name = "ungeteilteposition" Then ZeilenXML += 1
+            If tempReader.Name = "on:ungeteilteposition" Then ZeilenXML += 1
         End While
-        tempReader.Close()
+        Finally
+            tempReader.Close()
+        End Try
 
         ' A second full parse, used only to detect which grouping level the file uses.
         Dim xDoc123 As XDocument = New XDocument()
