@@ -97,6 +97,7 @@ Module Module_Import_Basis_B2063
 
         ' VDat A/N-Datei öffnen
         Dim ReadLesen As New System.IO.StreamReader(FileName, Encoding1)
+        Try
 
         ' Das Verzeichnis durchlaufen: Was soll "gemacht" werden.
         Do
@@ -114,9 +115,11 @@ Module Module_Import_Basis_B2063
             End If
         Loop
 
-        ReadLesen.Close()
+        Finally
+            ReadLesen.Close()
 
-        ReadLesen1.Close()
+            ReadLesen1.Close()
+        End Try
 
         ' The grid gets a row only through S records, so a file without price records is aborted
         ' here.
