@@ -182,6 +182,7 @@ Module Module_Langtext_A2063
             Case "O"
 
                 ' This is the same search as for "H", but it starts at the sub group lists.
+                HG_ = Nothing
                 For Each ebene2 In xDoc2...<og-liste>.Elements
                     If ebene2.HasAttributes Then
                         OG_ = ebene2.FirstAttribute.Value
@@ -258,6 +259,8 @@ Module Module_Langtext_A2063
 
             Case "L"
                 ' This is the same search as for "H", but it starts at the lg-liste level.
+                HG_ = Nothing
+                OG_ = Nothing
                 For Each ebene3 In xDoc2...<lg-liste>.Elements
                     If ebene3.HasAttributes Then
                         LG_ = ebene3.FirstAttribute.Value
