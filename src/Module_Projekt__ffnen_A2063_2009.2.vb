@@ -314,6 +314,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
                                             ' of the three names appears, the last one in document
                                             ' order decides W: "" for normalposition, "W" for
                                             ' wahlposition and "E" for eventualposition.
+                                            W = ""
                                             For Each xe In Item7.Elements("{http://www.oenorm.at/schema/A2063/2021-03-01}pzzv").Descendants
 
                                                 If xe.Name.LocalName = "normalposition" Then W = ""
@@ -467,6 +468,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
 
                                             ' The last of the three local names found under pzzv
                                             ' decides W.
+                                            W = ""
                                             For Each xe In Item7.Elements("{http://www.oenorm.at/schema/A2063/2021-03-01}pzzv").Descendants
 
                                                 If xe.Name.LocalName = "normalposition" Then W = ""
@@ -723,6 +725,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
 
 
                                         ' Matched by local name, and the last match decides W.
+                                        W = ""
                                         For Each xe In Item7.Elements("{http://www.oenorm.at/schema/A2063/2021-03-01}pzzv").Descendants
 
                                             If xe.Name.LocalName = "normalposition" Then W = ""
@@ -848,6 +851,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
 
 
                                         ' The last matching local name under pzzv decides W.
+                                        W = ""
                                         For Each xe In Item7.Elements("{http://www.oenorm.at/schema/A2063/2021-03-01}pzzv").Descendants
 
                                             If xe.Name.LocalName = "normalposition" Then W = ""
@@ -1054,6 +1058,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
 
 
                                     ' The last matching local name under pzzv decides W.
+                                    W = ""
                                     For Each xe In Item7.Elements("{http://www.oenorm.at/schema/A2063/2021-03-01}pzzv").Descendants
 
                                         If xe.Name.LocalName = "normalposition" Then W = ""
@@ -1175,6 +1180,7 @@ Partial Module Module_Projekt_öffnen_A2063_2021
                                     End If
 
 
+                                    W = ""
                                     For Each xe In Item7.Elements("{http://www.oenorm.at/schema/A2063/2021-03-01}pzzv").Descendants
 
                                         If xe.Name.LocalName = "normalposition" Then W = ""
