@@ -327,6 +327,7 @@ Partial Module Module_Projekt_öffnen_A2063_2009
                                             ' and the last of the three names found in document
                                             ' order sets W: "" for normalposition, "W" for
                                             ' wahlposition, "E" for eventualposition.
+                                            W = ""
                                             For Each normalwahlvariante In folgeposliste.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2009-06-01")).Descendants
 
                                                 If normalwahlvariante.Name.LocalName = "normalposition" Then W = ""
@@ -461,6 +462,7 @@ Partial Module Module_Projekt_öffnen_A2063_2009
 
                                             ' The last of the three pzzv names in document order
                                             ' decides W.
+                                            W = ""
                                             For Each normalwahlvariante In ungetpos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2009-06-01")).Descendants
 
                                                 If normalwahlvariante.Name.LocalName = "normalposition" Then W = ""
@@ -667,6 +669,7 @@ Partial Module Module_Projekt_öffnen_A2063_2009
                                         If folgeposliste.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value <> "" Then Z = folgeposliste.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value Else Z = ""
 
                                         ' The last matching pzzv name sets W.
+                                        W = ""
                                         For Each normalwahlvariante In folgeposliste.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2009-06-01")).Descendants
 
                                             If normalwahlvariante.Name.LocalName = "normalposition" Then W = ""
@@ -784,6 +787,7 @@ Partial Module Module_Projekt_öffnen_A2063_2009
                                         ' Z is "" when herkunftskennzeichen is missing.
                                         If ungetpos.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value <> "" Then Z = ungetpos.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value Else Z = ""
 
+                                        W = ""
                                         For Each normalwahlvariante In ungetpos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2009-06-01")).Descendants
 
                                             If normalwahlvariante.Name.LocalName = "normalposition" Then W = ""
@@ -952,6 +956,7 @@ Partial Module Module_Projekt_öffnen_A2063_2009
                                     ' Z is "" when herkunftskennzeichen is missing.
                                     If folgeposliste.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value <> "" Then Z = folgeposliste.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value Else Z = ""
 
+                                    W = ""
                                     For Each normalwahlvariante In folgeposliste.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2009-06-01")).Descendants
 
                                         If normalwahlvariante.Name.LocalName = "normalposition" Then W = ""
@@ -1062,6 +1067,7 @@ Partial Module Module_Projekt_öffnen_A2063_2009
 
                                     If ungetpos.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value <> "" Then Z = ungetpos.Descendants(XName.Get("herkunftskennzeichen", "http://www.oenorm.at/schema/A2063/2009-06-01")).Value Else Z = ""
 
+                                    W = ""
                                     For Each normalwahlvariante In ungetpos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2009-06-01")).Descendants
 
                                         If normalwahlvariante.Name.LocalName = "normalposition" Then W = ""
