@@ -158,8 +158,8 @@ Partial Module Module_Projekt_speichern_A2063_2009
     Dim iGrid1 As Integer = 0
     Dim iGrid2 As Integer = 0
     ''' <summary>
-    ''' Module fields are initialised once, when the module is first used, so this column index and
-    ''' the row count below are not re-read on later saves.
+    ''' Module fields are initialised once, when the module is first used, so this column index is
+    ''' not re-read on later saves; the row count below is read again at the start of each save.
     ''' </summary>
     Dim CellColInd As Integer = Form1.DataGridView1.CurrentCellAddress.X
     Dim Zeilen As Integer = Form1.DataGridView1.Rows.Count - 1
@@ -170,6 +170,7 @@ Partial Module Module_Projekt_speichern_A2063_2009
     ''' reprocesses the temporary exchange file at its deepest outline level.
     ''' </summary>
     Public Sub Projekt_speichernA2063_2009()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
         ' "/" divides as Double and the result is rounded to Integer on assignment, e.g. 100 rows
         ' give Zeilen 99, so 100 / 6 = 16.67 and the maximum becomes 17. An empty grid gives
         ' Zeilen -1 and a maximum of 0.
@@ -240,6 +241,7 @@ Partial Module Module_Projekt_speichern_A2063_2009
     ''' settings, then processes the file the same way as a plain save.
     ''' </summary>
     Public Sub Projekt_speichern_unterA2063_2009()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
 
         Form1.ToolStripProgressBar1.Maximum = (Zeilen + 1) / 6
         Form1.ToolStripProgressBar1.Minimum = 0
