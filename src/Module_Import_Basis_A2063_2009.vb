@@ -144,6 +144,7 @@ Module Module_Import_Basis_A2063_2009
 
         ' The running position number is reset for each import.
         LfdPosNr = 0
+        ZeilenXML = 0
         Form1.ToolStripProgressBar1.Value = 0
         Form1.ToolStripProgressBar1.Visible = True
         Form1.ToolStripStatusLabel12.Text = "Basis-Datei wird gelesen, bitte warten.."
@@ -195,14 +196,14 @@ Module Module_Import_Basis_A2063_2009
 
         ' Reading the file to the end is what drives schema validation. ValidationCallBack fires
         ' during this loop, so the loop counts positions and checks the schema at the same time.
+        Try
         While xmlReader.Read()
-            ' Name is the qualified name, prefix included. So the prefix "on:" is counted for
-            ' folgeposition, while ungeteilteposition is matched only without a prefix. End tags
-            ' carry the same Name, so an element with content is counted twice, at its start and
-            ' at its end.
+            ' Name is the qualified name, prefix included, so both positions are counted with
+            ' the prefix "on:" and without. End tags carry the same Name, so an element with
+            ' content is counted twice, at its start and at its end.
             If xmlReader.Name = "on:folgeposition" Then
-                ' ZeilenXML is module-level and is not reset in this sub. It carries over from
-                ' earlier imports in the same run and is only used as the progress bar maximum.
+                ' ZeilenXML is module-level and set to 0 above. It is only used as the progress bar
+                ' maximum.
                 ZeilenXML += 1
             End If
             If xmlReader.Name = "folgeposition" Then
@@ -211,11 +212,16 @@ Module Module_Import_Basis_A2063_2009
             If xmlReader.Name = "ungeteilteposition" Then
                 ZeilenXML += 1
             End If
+            If xmlReader.Name = "on:ungeteilteposition" Then
+                ZeilenXML += 1
+            End If
         End While
 
         ' The reader is closed before XDocument.Load so that the file is not held open while it is
         ' read a second time.
-        xmlReader.Close()
+        Finally
+            xmlReader.Close()
+        End Try
 
         Dim xml1 As XDocument = New XDocument()
         ' This second parse does not validate. Validation happened only in the reader loop above.
