@@ -152,8 +152,8 @@ Module Module_Generieren_A2063_2009
                                         End If
 
                                         ' Later matches override earlier ones. If none of the
-                                        ' three names occurs, W keeps the value from the previous
-                                        ' entry.
+                                        ' three names occurs, W stays empty.
+                                        W = ""
                                         For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                             If pzzv.Name.LocalName = "normalposition" Then W = ""
                                             If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -212,6 +212,7 @@ Module Module_Generieren_A2063_2009
                                             Z = ""
                                         End If
 
+                                        W = ""
                                         For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                             If pzzv.Name.LocalName = "normalposition" Then W = ""
                                             If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -269,6 +270,7 @@ Module Module_Generieren_A2063_2009
                                         Z = ""
                                     End If
 
+                                    W = ""
                                     For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                         If pzzv.Name.LocalName = "normalposition" Then W = ""
                                         If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -312,6 +314,7 @@ Module Module_Generieren_A2063_2009
                                         Z = ""
                                     End If
 
+                                    W = ""
                                     For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                         If pzzv.Name.LocalName = "normalposition" Then W = ""
                                         If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -367,6 +370,7 @@ Module Module_Generieren_A2063_2009
                                     Z = ""
                                 End If
 
+                                W = ""
                                 For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                     If pzzv.Name.LocalName = "normalposition" Then W = ""
                                     If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -410,6 +414,7 @@ Module Module_Generieren_A2063_2009
                                     Z = ""
                                 End If
 
+                                W = ""
                                 For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                     If pzzv.Name.LocalName = "normalposition" Then W = ""
                                     If pzzv.Name.LocalName = "wahlposition" Then W = "W"

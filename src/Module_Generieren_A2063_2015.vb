@@ -162,10 +162,10 @@ Module Module_Generieren_A2063_2015
                                         End If
 
                                         '********************************pzzv**************************
+                                        W = ""
                                         For Each xtElementsW In xtElementsFP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                             ' The last of these markers found below pzzv decides.
-                                            ' Without a pzzv element, W is not reset and keeps the
-                                            ' previous position's value.
+                                            ' Without a pzzv element, W stays empty.
                                             If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                             If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
                                             If xtElementsW.Name.LocalName = "eventualposition" Then W = "E"
@@ -237,6 +237,7 @@ Module Module_Generieren_A2063_2015
                                             Z = ""
                                         End If
                                         '************************************pzzv**********************************
+                                        W = ""
                                         For Each xtElementsW In xtElementsUP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                             If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                             If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -325,6 +326,7 @@ Module Module_Generieren_A2063_2015
                                         Z = ""
                                     End If
                                     '********************************pzzv**************************
+                                    W = ""
                                     For Each xtElementsW In xtElementsFP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                         If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                         If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -381,6 +383,7 @@ Module Module_Generieren_A2063_2015
                                         Z = ""
                                     End If
                                     '************************************pzzv**********************************
+                                    W = ""
                                     For Each xtElementsW In xtElementsUP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                         If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                         If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -465,6 +468,7 @@ Module Module_Generieren_A2063_2015
                                     Z = ""
                                 End If
                                 '********************************pzzv**************************
+                                W = ""
                                 For Each xtElementsW In xtElementsFP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                     If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                     If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -521,6 +525,7 @@ Module Module_Generieren_A2063_2015
                                     Z = ""
                                 End If
                                 '************************************pzzv**********************************
+                                W = ""
                                 For Each xtElementsW In xtElementsUP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                     If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                     If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"

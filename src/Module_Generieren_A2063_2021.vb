@@ -127,8 +127,8 @@ Module Module_Generieren_A2063_2021
                                             Z = ""
                                         End If
                                         ' When several marker elements occur, the last one wins.
-                                        ' Without a pzzv element, W keeps the previous position's
-                                        ' value.
+                                        ' Without a pzzv element, W stays empty.
+                                        W = ""
                                         For Each pzzvElement In folgeElement.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                             If pzzvElement.Name.LocalName = "normalposition" Then W = ""
                                             If pzzvElement.Name.LocalName = "wahlposition" Then W = "W"
@@ -177,6 +177,7 @@ Module Module_Generieren_A2063_2021
                                         Else
                                             Z = ""
                                         End If
+                                        W = ""
                                         For Each pzzvElement In ungetElement.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                             If pzzvElement.Name.LocalName = "normalposition" Then W = ""
                                             If pzzvElement.Name.LocalName = "wahlposition" Then W = "W"
@@ -235,6 +236,7 @@ Module Module_Generieren_A2063_2021
                                     Else
                                         Z = ""
                                     End If
+                                    W = ""
                                     For Each pzzvElement In folgeElement.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                         If pzzvElement.Name.LocalName = "normalposition" Then W = ""
                                         If pzzvElement.Name.LocalName = "wahlposition" Then W = "W"
@@ -271,6 +273,7 @@ Module Module_Generieren_A2063_2021
                                     Else
                                         Z = ""
                                     End If
+                                    W = ""
                                     For Each pzzvElement In ungetElement.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                         If pzzvElement.Name.LocalName = "normalposition" Then W = ""
                                         If pzzvElement.Name.LocalName = "wahlposition" Then W = "W"
@@ -327,6 +330,7 @@ Module Module_Generieren_A2063_2021
                                 Else
                                     Z = ""
                                 End If
+                                W = ""
                                 For Each pzzvElement In folgeElement.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                     If pzzvElement.Name.LocalName = "normalposition" Then W = ""
                                     If pzzvElement.Name.LocalName = "wahlposition" Then W = "W"
@@ -364,6 +368,7 @@ Module Module_Generieren_A2063_2021
                                 Else
                                     Z = ""
                                 End If
+                                W = ""
                                 For Each pzzvElement In ungetElement.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                     If pzzvElement.Name.LocalName = "normalposition" Then W = ""
                                     If pzzvElement.Name.LocalName = "wahlposition" Then W = "W"

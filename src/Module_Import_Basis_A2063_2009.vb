@@ -474,11 +474,11 @@ Module Module_Import_Basis_A2063_2009
                                                     Z = ""
                                                 End If
                                                 '************************************* W auslesen ********************************************
+                                                W = ""
                                                 For Each PosArt In Folgepos.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
 
                                                     ' The last of the three kinds found under pzzv wins.
-                                                    ' If none of them occurs, W keeps the value left by
-                                                    ' the previous position, because W is module-level.
+                                                    ' If none of them occurs, W stays empty.
                                                     If PosArt.Name.LocalName = "normalposition" Then
                                                         W = ""
                                                     End If
@@ -557,6 +557,7 @@ Module Module_Import_Basis_A2063_2009
                                                     Z = ""
                                                 End If
                                                 '************************************* W auslesen ********************************************
+                                                W = ""
                                                 For Each PosArt In UngeteilteLV.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
 
                                                     If PosArt.Name.LocalName = "normalposition" Then
@@ -692,6 +693,7 @@ Module Module_Import_Basis_A2063_2009
                                                 Z = ""
                                             End If
                                             '************************************* W auslesen ********************************************
+                                            W = ""
                                             For Each PosArt In Folgepos.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
 
                                                 If PosArt.Name.LocalName = "normalposition" Then
@@ -758,6 +760,7 @@ Module Module_Import_Basis_A2063_2009
                                                 Z = ""
                                             End If
                                             '************************************* W auslesen ********************************************
+                                            W = ""
                                             For Each PosArt In UngeteilteLV.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
 
                                                 If PosArt.Name.LocalName = "normalposition" Then
@@ -881,6 +884,7 @@ Module Module_Import_Basis_A2063_2009
                                             Z = ""
                                         End If
                                         '************************************* W auslesen ********************************************
+                                        W = ""
                                         For Each PosArt In Folgepos.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
 
                                             If PosArt.Name.LocalName = "normalposition" Then
@@ -948,6 +952,7 @@ Module Module_Import_Basis_A2063_2009
                                             Z = ""
                                         End If
                                         '************************************* W auslesen ********************************************
+                                        W = ""
                                         For Each PosArt In UngeteilteLV.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
 
                                             If PosArt.Name.LocalName = "normalposition" Then

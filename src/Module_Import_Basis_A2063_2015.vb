@@ -460,8 +460,8 @@ Module Module_Import_Basis_A2063_2015
 
 
                                             ' The last matching element in document order decides.
-                                            ' If pzzv holds none of the three, W keeps the value
-                                            ' from the previous row.
+                                            ' If pzzv holds none of the three, W stays empty.
+                                            W = ""
                                             For Each element In OZeileElem.<pzzv>.Descendants
 
                                                 If element.Name.LocalName = "normalposition" Then W = ""
@@ -535,6 +535,7 @@ Module Module_Import_Basis_A2063_2015
                                             If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                            W = ""
                                             For Each element In OZeileElem.<pzzv>.Descendants
 
                                                 If element.Name.LocalName = "normalposition" Then W = ""
@@ -709,6 +710,7 @@ Module Module_Import_Basis_A2063_2015
                                         If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                        W = ""
                                         For Each element In OZeileElem.<pzzv>.Descendants
 
                                             If element.Name.LocalName = "normalposition" Then W = ""
@@ -771,6 +773,7 @@ Module Module_Import_Basis_A2063_2015
                                         If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                        W = ""
                                         For Each element In OZeileElem.<pzzv>.Descendants
 
                                             If element.Name.LocalName = "normalposition" Then W = ""
@@ -912,6 +915,7 @@ Module Module_Import_Basis_A2063_2015
                                     If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                    W = ""
                                     For Each element In OZeileElem.<pzzv>.Descendants
 
                                         If element.Name.LocalName = "normalposition" Then W = ""
@@ -974,6 +978,7 @@ Module Module_Import_Basis_A2063_2015
                                     If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                    W = ""
                                     For Each element In OZeileElem.<pzzv>.Descendants
 
                                         If element.Name.LocalName = "normalposition" Then W = ""

@@ -366,8 +366,8 @@ Module Module_Import_Basis_A2063_2021
                                             End If
                                             ' Only descendants of a pzzv that is a direct child
                                             ' are checked. When several markers occur, the last
-                                            ' one wins. If none is found, W keeps the value of the
-                                            ' previous row.
+                                            ' one wins. If none is found, W stays empty.
+                                            W = ""
                                             For Each xzusatz In xFolgePos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                                 If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                                 If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -431,8 +431,8 @@ Module Module_Import_Basis_A2063_2021
                                                 Z = ""
                                             End If
 
-                                            ' The last marker found wins. Without one, W keeps the
-                                            ' value of the previous row.
+                                            ' The last marker found wins. Without one, W stays empty.
+                                            W = ""
                                             For Each xzusatz In xUnget.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                                 If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                                 If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -557,8 +557,8 @@ Module Module_Import_Basis_A2063_2021
                                         Else
                                             Z = ""
                                         End If
-                                        ' The last marker found wins. Without one, W keeps the
-                                        ' value of the previous row.
+                                        ' The last marker found wins. Without one, W stays empty.
+                                        W = ""
                                         For Each xzusatz In xFolgePos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                             If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                             If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -611,8 +611,8 @@ Module Module_Import_Basis_A2063_2021
                                             Z = ""
                                         End If
 
-                                        ' The last marker found wins. Without one, W keeps the
-                                        ' previous value.
+                                        ' The last marker found wins. Without one, W stays empty.
+                                        W = ""
                                         For Each xzusatz In xUnget.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                             If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                             If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -710,8 +710,8 @@ Module Module_Import_Basis_A2063_2021
                                     Else
                                         Z = ""
                                     End If
-                                    ' The last marker found wins. Without one, W keeps the value
-                                    ' of the previous row.
+                                    ' The last marker found wins. Without one, W stays empty.
+                                    W = ""
                                     For Each xzusatz In xFolgePos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                         If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                         If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -762,8 +762,8 @@ Module Module_Import_Basis_A2063_2021
                                         Z = ""
                                     End If
 
-                                    ' The last marker found wins. Without one, W keeps the
-                                    ' previous value.
+                                    ' The last marker found wins. Without one, W stays empty.
+                                    W = ""
                                     For Each xzusatz In xUnget.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                         If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                         If xzusatz.Name.LocalName = "wahlposition" Then W = "W"

@@ -29,7 +29,7 @@ Partial Module Module_Projekt_öffnen_A2063_2015
     ''' Loads an A2063 project file into the three grids. Gruppe chooses the outermost level to
     ''' walk: "H", "O" or "L". Order of work: header data is read and saved, the variant columns are
     ''' renamed, the price basis date is set, then position rows and group total rows are written,
-    ''' and the grids are formatted and recalculated. HG, OG, LG, ULG, GRundtextNR, W and the price
+    ''' and the grids are formatted and recalculated. HG, OG, LG, ULG, GRundtextNR and the price
     ''' values are not declared here and carry over from one element to the next.
     ''' </summary>
     Public Sub Lesen(FileNameProjekt As String, Gruppe As String)
@@ -333,6 +333,7 @@ Partial Module Module_Projekt_öffnen_A2063_2015
                                             End If
                                             ' Kalkulationsgrundlage keine Eintragung 
 
+                                            W = ""
                                             For Each pzzvElement In XeFPOS.Elements(XNamespace.Get("http://www.oenorm.at/schema/A2063/2015-07-15") + "pzzv").Descendants()
                                                 'WENN Teilleistung Typ : normalposition
                                                 If pzzvElement.Name.LocalName = "normalposition" Then
@@ -340,10 +341,10 @@ Partial Module Module_Projekt_öffnen_A2063_2015
                                                     ' searched, then everything below them. Names are
                                                     ' matched by local name alone, so the namespace
                                                     ' plays no part here. When several markers appear,
-                                                    ' the last one in document order wins. W is not
+                                                    ' the last one in document order wins. W is
                                                     ' cleared before the loop, so a position with no
-                                                    ' pzzv, or with none of the three markers, keeps the
-                                                    ' W of the position handled before it.
+                                                    ' pzzv, or with none of the three markers, has an
+                                                    ' empty W.
                                                     W = ""
                                                 End If
                                                 ' Position gleichwertig 
@@ -528,12 +529,12 @@ Partial Module Module_Projekt_öffnen_A2063_2015
 
                                             ' Kalkulationsgrundlage keine Eintragung 
 
+                                            W = ""
                                             For Each pzzvElement In xeTEIL.Elements(XNamespace.Get("http://www.oenorm.at/schema/A2063/2015-07-15") + "pzzv").Descendants()
                                                 'WENN Teilleistung Typ : normalposition
                                                 If pzzvElement.Name.LocalName = "normalposition" Then
-                                                    ' W is not cleared first, so an ungeteilteposition
-                                                    ' without a marker keeps the W of the position
-                                                    ' before it.
+                                                    ' W is cleared first, so an ungeteilteposition
+                                                    ' without a marker has an empty W.
                                                     W = ""
                                                 End If
                                                 ' Position gleichwertig 
@@ -824,11 +825,12 @@ Partial Module Module_Projekt_öffnen_A2063_2015
                                         End If
                                         ' Kalkulationsgrundlage keine Eintragung 
 
+                                        W = ""
                                         For Each pzzvElement In XeFPOS.Elements(XNamespace.Get("http://www.oenorm.at/schema/A2063/2015-07-15") + "pzzv").Descendants()
                                             'WENN Teilleistung Typ : normalposition
                                             If pzzvElement.Name.LocalName = "normalposition" Then
                                                 ' Matched by local name; the last marker wins, and
-                                                ' without one W keeps the previous position's value.
+                                                ' without one W stays empty.
                                                 W = ""
                                             End If
                                             ' Position gleichwertig 
@@ -981,11 +983,11 @@ Partial Module Module_Projekt_öffnen_A2063_2015
                                         End If
                                         ' Kalkulationsgrundlage keine Eintragung 
 
+                                        W = ""
                                         For Each pzzvElement In xeTEIL.Elements(XNamespace.Get("http://www.oenorm.at/schema/A2063/2015-07-15") + "pzzv").Descendants()
                                             'WENN Teilleistung Typ : normalposition
                                             If pzzvElement.Name.LocalName = "normalposition" Then
-                                                ' W keeps the previous value when no marker is
-                                                ' found.
+                                                ' W stays empty when no marker is found.
                                                 W = ""
                                             End If
                                             ' Position gleichwertig 
@@ -1227,11 +1229,11 @@ Partial Module Module_Projekt_öffnen_A2063_2015
                                     End If
                                     ' Kalkulationsgrundlage keine Eintragung 
 
+                                    W = ""
                                     For Each pzzvElement In XeFPOS.Elements(XNamespace.Get("http://www.oenorm.at/schema/A2063/2015-07-15") + "pzzv").Descendants()
                                         'WENN Teilleistung Typ : normalposition
                                         If pzzvElement.Name.LocalName = "normalposition" Then
-                                            ' The last marker wins; without one, W keeps the
-                                            ' previous position's value.
+                                            ' The last marker wins; without one, W stays empty.
                                             W = ""
                                         End If
                                         ' Position gleichwertig 
@@ -1383,10 +1385,11 @@ Partial Module Module_Projekt_öffnen_A2063_2015
                                     End If
                                     ' Kalkulationsgrundlage keine Eintragung 
 
+                                    W = ""
                                     For Each pzzvElement In xeTEIL.Elements(XNamespace.Get("http://www.oenorm.at/schema/A2063/2015-07-15") + "pzzv").Descendants()
                                         'WENN Teilleistung Typ : normalposition
                                         If pzzvElement.Name.LocalName = "normalposition" Then
-                                            ' W keeps the previous value when no marker is found.
+                                            ' W stays empty when no marker is found.
                                             W = ""
                                         End If
                                         ' Position gleichwertig 
