@@ -60,9 +60,13 @@ Module Module_Generieren_A2063_2009
         HIerarchieO = False
         Dim DokumentVergleich As New XDocument
 
-        ' XDocument.Load throws on a missing file or malformed XML before any grid cell is
-        ' touched.
-        DokumentVergleich = XDocument.Load(FileNameImport)
+        ' A file that is not well-formed XML clears the status label and imports nothing.
+        Try
+            DokumentVergleich = XDocument.Load(FileNameImport)
+        Catch ex As System.Xml.XmlException
+            Dialog_Main.Label159.Text = ""
+            Exit Sub
+        End Try
         ' The test is on the text, so a gliederung-hg element that exists but is empty does not
         ' count.
         If DokumentVergleich.Descendants("{http://www.oenorm.at/schema/A2063/2009-06-01}gliederung-hg").Value <> Nothing Then

@@ -25,8 +25,7 @@ Module Module_Generieren_A2063_2015
 
         '*********** Test auf Gliederung ************************************************
         Form1.OpenFileDialog1.Title = "Bitte Datei im Format ÖNORM A2063 / 2015 auswählen:"
-        ' The "*.*" pattern lets any file through, and a non-XML file then fails at
-        ' XDocument.Load.
+        ' The "*.*" pattern lets any file through.
         Form1.OpenFileDialog1.Filter = "ÖNORM A2063 *.onlv, *.* |*.onlv; *.VD; *.*"
         If Form1.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             FileNameImport = Form1.OpenFileDialog1.FileName
@@ -42,9 +41,13 @@ Module Module_Generieren_A2063_2015
         Dialog_Main.Update()
 
         Gruppe_H = False : Gruppe_O = False
-        ' A malformed or unreadable file throws here. Nothing in this module catches it, and
-        ' Label159 keeps showing "Bitte warten...".
-        xdoc_Gliederung_A2063_2015 = XDocument.Load(FileNameImport)
+        ' A file that is not well-formed XML clears the status label and imports nothing.
+        Try
+            xdoc_Gliederung_A2063_2015 = XDocument.Load(FileNameImport)
+        Catch ex As System.Xml.XmlException
+            Dialog_Main.Label159.Text = ""
+            Exit Sub
+        End Try
 
         ' On a sequence of elements, Value is the text of the first match, or Nothing if there is
         ' none. Nothing equals an empty string here, so an hg element with no text counts as
