@@ -34,9 +34,10 @@ Partial Module Module_Projekt_speichern_A2063_2015
     Dim FileNameProjektA2063 As String
 
     Public Sub Projekt_speichernA2063_2015()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
 
-        ' Evaluated on every call but based on the row count captured once at first module use.
-        ' For example, 59 rows gives 60/6 = 10, while 62 rows gives 63/6 = 10.5, which CInt rounds
+        ' The row count is read again at the start of each save. For example, 59 rows gives
+        ' 60/6 = 10, while 62 rows gives 63/6 = 10.5, which CInt rounds
         ' to even (10). An empty grid gives 0.
         Form1.ToolStripProgressBar1.Maximum = CInt((Zeilen + 1) / 6)
         Form1.ToolStripProgressBar1.Minimum = 0
@@ -108,6 +109,7 @@ Partial Module Module_Projekt_speichern_A2063_2015
 
     End Sub
     Public Sub Projekt_speichern_unterA2063_2015()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
 
         Form1.ToolStripProgressBar1.Maximum = CInt((Zeilen + 1) / 6)
         Form1.ToolStripProgressBar1.Minimum = 0

@@ -21,8 +21,8 @@ Partial Module Module_Projekt_speichern_A2063_2021
             PPVA01, PPVA02, PPVA03, PPVA04, PPVA05, PPVA06, PPVA07, PPVA08, PPVA09, PPVA10, PPVA11, PPVA12,
             PRA1, PRA2, EP, PP, VerglPosLV, FileName, FileNameProjektA2063 As String
     ''' <summary>
-    ''' These fields are initialised once, when the module is first used. Zeilen and CellColInd keep
-    ''' the grid state of that moment and are not refreshed on later saves.
+    ''' These fields are initialised once, when the module is first used. CellColInd keeps the grid
+    ''' state of that moment and is not refreshed on later saves; Zeilen is read again at each save.
     ''' </summary>
     Dim iGrid1 As Integer = 0, iGrid2 As Integer = 0,
             CellColInd As Integer = Form1.DataGridView1.CurrentCellAddress.X, Zeilen As Integer = Form1.DataGridView1.Rows.Count - 1, NameBauvorhaben As String = Nothing
@@ -31,6 +31,7 @@ Partial Module Module_Projekt_speichern_A2063_2021
     ''' outline level found, then starts the backup timer.
     ''' </summary>
     Public Sub Projekt_speichernA2063_2021()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
 
         ' The Double quotient is rounded into the Integer Maximum. 100 grid rows give Zeilen 99
         ' and 100 / 6 = 16.67, so Maximum is 17. An empty grid gives Zeilen -1 and Maximum 0.
@@ -100,6 +101,7 @@ Partial Module Module_Projekt_speichern_A2063_2021
     ''' the temp work file the same way as Projekt_speichernA2063_2021.
     ''' </summary>
     Public Sub Projekt_speichern_unterA2063_2021()
+        Zeilen = Form1.DataGridView1.Rows.Count - 1
 
         Form1.ToolStripProgressBar1.Maximum = (Zeilen + 1) / 6
         Form1.ToolStripProgressBar1.Minimum = 0
