@@ -192,6 +192,37 @@ Public Class Issue3GridTests
     End Sub
 
     <Fact>
+    Public Sub Mittelwert_OhneVariantenpreiseSetztDieBasisAufNull()
+        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+
+        f.BillistpreiseInBasisToolStripMenuItem.PerformClick()
+        Dim f9 As Form9 = Kalk001.My.MyProject.Forms.Form9
+        f9.RadioButton3.Checked = True
+        f9.Button1.PerformClick()
+
+        Assert.Equal({"0,00", "0,00", "0,00"}, Block(f, 0, 11).Take(3))
+    End Sub
+
+    ''' <summary>A Basis EP edited in the search grid writes the shares under its own block, which is the last one.</summary>
+    <Fact>
+    Public Sub Suchen_BasisEPSchreibtAnteileInDenEigenenBlock()
+        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim d As DruckPositionen = Kalk001.My.MyProject.Forms.DruckPositionen
+        d.Show()
+        d.TextBox1.Text = "Humus"
+
+        d.DataGridView1.CurrentCell = d.DataGridView1.Rows(2).Cells(11)
+        d.DataGridView1.BeginEdit(True)
+        d.DataGridView1.EditingControl.Text = "5"
+        d.DataGridView1.EndEdit()
+        Application.DoEvents()
+
+        Assert.Equal("5,00", f.DataGridView1.Rows(2).Cells(11).Value)
+        Assert.Equal(4, d.DataGridView1.Rows.Count)
+        Assert.Equal("0,00", d.DataGridView1.Rows(3).Cells(12).Value)
+    End Sub
+
+    <Fact>
     Public Sub Suchen_ZeigtTrefferMitPreisen()
         Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
         Dim d As DruckPositionen = Kalk001.My.MyProject.Forms.DruckPositionen

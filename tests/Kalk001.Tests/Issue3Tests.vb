@@ -64,4 +64,19 @@ Public Class Issue3Tests
         Assert.False(Form4.Visible)
     End Sub
 
+    ''' <summary>The long text of a list without main groups is found after one of a list with them.</summary>
+    <Fact>
+    Public Sub Langtext_OhneHauptgruppenNachListeMitHauptgruppen()
+        For Each Datei As String In {"a2063_2009_hg.onlv", "a2063_2009.onlv"}
+            Dim f As Form1 = Laden(Datei)
+            Dim Form4 As Form4 = Kalk001.My.MyProject.Forms.Form4
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(7)
+            GetType(Form1).GetMethod("DataGridView1_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(f, {f.DataGridView1, New DataGridViewCellEventArgs(7, 0)})
+
+            Assert.Equal("Humus abtragen 20 cm", Form4.TextBox6.Text)
+            Form4.OK_Button.PerformClick()
+        Next
+    End Sub
+
 End Class

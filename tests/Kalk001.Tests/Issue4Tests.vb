@@ -43,6 +43,23 @@ Public Class Issue4Tests
         Assert.Equal({"2,40", "1,00", "2,60", "1,20", PRA1Pos2}, Zellen(f, 0, 12, 1, 12, 0, 13, 1, 13, 6, 12))
     End Sub
 
+    ''' <summary>A normal position without pzzv after a Wahlposition is no Wahlposition.</summary>
+    <Theory>
+    <InlineData("a2063_2009_projekt.VD")>
+    <InlineData("a2063_2015_projekt.VD")>
+    <InlineData("a2063_2021_projekt.VD")>
+    Public Sub Projekt_oeffnen_PositionOhnePzzvNachWahlposition(Datei As String)
+        Dim Pfad As String = Kopie(Datei)
+        Dim Text As String = File.ReadAllText(Pfad)
+        Dim Marken = System.Text.RegularExpressions.Regex.Matches(Text, "<pzzv>\s*<normalposition/>\s*</pzzv>")
+        Text = Text.Remove(Marken(1).Index, Marken(1).Length)
+        File.WriteAllText(Pfad, Text.Remove(Marken(0).Index, Marken(0).Length).Insert(Marken(0).Index, "<pzzv><wahlposition/></pzzv>"))
+
+        Dim f As Form1 = Oeffnen(Pfad)
+
+        Assert.Equal({"W", ""}, Zellen(f, 0, 6, 6, 6))
+    End Sub
+
     ''' <summary>
     ''' "Projekt Speichern" right after opening writes to the opened file; opened again, it shows
     ''' the changed price and name and the others as before.

@@ -80,6 +80,27 @@ Public Class Issue8Tests
         Assert.Equal(Seiten, Gedruckt.Count(Function(t) t.Replace(" ", "").Contains("Seite:")))
     End Sub
 
+    ''' <summary>Six positions fill a page, so a seventh is printed on a second position page.</summary>
+    <Fact>
+    Public Sub Projektdruck_SiebtePositionAufZweiterPositionsseite()
+        Dim f As Form1 = Projekt()
+        For Nr As Integer = 5 To 7
+            f.RowsDataGridView1(Nr, "01", "01", "02", "00000" & Nr, "", "", "Position " & Nr, "1", "m", "1,00", "0,00", "1,00", "1,00")
+        Next
+        Kalk001.My.MyProject.Forms.Form6 = Nothing
+        Dim F6 As Form6 = Kalk001.My.MyProject.Forms.Form6
+        Dim Vorschau As New PreviewPrintController
+        AddHandler F6.Shown, Sub()
+                                 F6.PrintPreviewDialog1.Document.PrintController = Vorschau
+                                 F6.DruckStart()
+                             End Sub
+        f.ProjektDruckenToolStripMenuItem.PerformClick()
+        Kalk001.My.MyProject.Forms.Form6 = Nothing
+
+        Dim Band As String() = Vorschau.GetPreviewPageInfo().Select(Function(s) CType(s.Image, Bitmap).GetPixel(200, 111).ToArgb.ToString("X")).ToArray()
+        Assert.Equal({Color.White, Color.Blue, Color.Blue, Color.Green}.Select(Function(c) c.ToArgb.ToString("X")), Band)
+    End Sub
+
     <Fact>
     Public Sub Etiketten_VorschauUndEineSeiteMitVariantenUndSummen()
         Dim f As Form1 = Projekt()
