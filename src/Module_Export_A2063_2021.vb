@@ -38,7 +38,7 @@ Module Module_Export_A2063_2021
         'Datei "Kalk_Temp" (Kennrorm der Datei) laden
 
         Dim FileName_Temp As String = Temp_Ordner & "\Kalk_Temp.onlv"
-        Dim Ausgabeverzeichnis As String
+        Dim Endung As String
         ' The variant column is the column of the current cell. Its Name appears in the file name
         ' and in the final message.
         Dim VA_Spalte As Integer = Form1.DataGridView1.CurrentCellAddress.X
@@ -53,9 +53,9 @@ Module Module_Export_A2063_2021
         ' The = Nothing comparison is also true for an empty string, so an empty setting falls
         ' back to "onlv".
         If My.Settings.EndungExport = Nothing Then
-            Ausgabeverzeichnis = "onlv"
+            Endung = "onlv"
         Else
-            Ausgabeverzeichnis = My.Settings.EndungExport
+            Endung = My.Settings.EndungExport
         End If
 
         Dim PreisbasisOrdnerName, VarianteOrdnerName, DatumAngebotsabgabeOrdnerName, NameBauvorhabenOrdnerName, StrFreitextOrdnerName, Export_Ordnername, Variantenname As String
@@ -103,9 +103,9 @@ Module Module_Export_A2063_2021
             .AddExtension = True
             .Title = " V-Dat A2063 Ing. Hans Beispiel Variante Speichern"
             .InitialDirectory = My.Settings.StartordnerExportB2063
-            .DefaultExt = Ausgabeverzeichnis
+            .DefaultExt = Endung
             ' The label shows the configured extension, while the filter pattern is always *.onlv.
-            .Filter = "Export ÖN A2063 *." & Ausgabeverzeichnis & "|*.onlv"
+            .Filter = "Export ÖN A2063 *." & Endung & "|*.onlv"
             .FileName = Trim(OrdnerName_)
         End With
 

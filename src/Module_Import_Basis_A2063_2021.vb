@@ -135,8 +135,8 @@ Module Module_Import_Basis_A2063_2021
         ' so the whole file is read and every violation is collected. Malformed XML still throws
         ' XmlException from Read.
         AddHandler ValidierungsKriterien.ValidationEventHandler, AddressOf ValidationCallBack
-        Dim FehlerMeldung As Boolean = False
-        Dim FehlerMeldung1 As Boolean = False
+        Dim HGVorhanden As Boolean = False
+        Dim OGVorhanden As Boolean = False
         ' Validation happens only while this reader reads. The XDocument loads further down do not
         ' validate.
         Dim tempReader As System.Xml.XmlReader = System.Xml.XmlReader.Create(FileNameBasis, ValidierungsKriterien)
@@ -162,8 +162,8 @@ Module Module_Import_Basis_A2063_2021
         ' The axis Value returns the text of the first gliederung-hg, or Nothing if there is none.
         ' Comparing with Nothing treats Nothing as "", so an element that exists but is empty also
         ' leaves the flag False.
-        If xDoc123.Descendants(XName.Get("gliederung-hg", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then FehlerMeldung = True
-        If xDoc123.Descendants(XName.Get("gliederung-og", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then FehlerMeldung1 = True
+        If xDoc123.Descendants(XName.Get("gliederung-hg", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then HGVorhanden = True
+        If xDoc123.Descendants(XName.Get("gliederung-og", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then OGVorhanden = True
 
         ' This check must come after the reader loop, because ValidationCallBack only runs during
         ' Read. Any schema error clears AB2063. If AB2063 is already empty before the import, the
@@ -176,9 +176,9 @@ Module Module_Import_Basis_A2063_2021
 
         ' HG takes priority over OG, and LG is the fallback when neither level has text. Lesen
         ' walks the tree from the level chosen here.
-        If FehlerMeldung = True Then
+        If HGVorhanden = True Then
             Lesen(FileNameBasis, "H")
-        ElseIf FehlerMeldung = False And FehlerMeldung1 = True Then
+        ElseIf HGVorhanden = False And OGVorhanden = True Then
             Lesen(FileNameBasis, "O")
         Else
             Lesen(FileNameBasis, "L")
