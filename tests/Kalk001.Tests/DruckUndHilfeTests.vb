@@ -5,10 +5,10 @@ Imports Kalk001
 ''' Printing, help, update check and links, through the stand-ins of .ci/run and stubs/: the CUPS
 ''' PDF queue, the help viewer and xdg-open that record into STUB_LOG, and the FTP update server.
 ''' </summary>
-Public Class Issue8Tests
+Public Class DruckUndHilfeTests
 
     Private ReadOnly Stubs As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs"))
-    Private ReadOnly StubLog As String = Path.Combine(Path.GetTempPath(), "stubs_issue8.log")
+    Private ReadOnly StubLog As String = Path.Combine(Path.GetTempPath(), "stubs_tests.log")
 
     Private Function Projekt() As Form1
         Dim f As Form1 = NeuesForm1()

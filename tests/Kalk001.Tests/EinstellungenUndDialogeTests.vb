@@ -1,6 +1,6 @@
 Imports Kalk001
 
-Public Class Issue7Tests
+Public Class EinstellungenUndDialogeTests
 
     Private Function Geladen() As Form1
         Dim f As Form1 = NeuesForm1()

@@ -6,7 +6,7 @@ Imports Kalk001
 ''' and grid events on the B2063 sample (four positions: 1 "Humus abtragen" 250 m2 with Basis
 ''' 2,50 + 1,10; 2 and 3 unpriced; 4 a W position).
 ''' </summary>
-Public Class Issue3GridTests
+Public Class GridTests
 
     ''' <summary>Types Wert into a cell as the user does: current cell, edit, end of edit.</summary>
     Private Shared Sub Tippen(Grid As DataGridView, Zeile As Integer, Spalte As Integer, Wert As String)
@@ -30,7 +30,7 @@ Public Class Issue3GridTests
 
     <Fact>
     Public Sub DurchrechnenSpalte_RechnetBloeckeUndSummen()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         f.DataGridView1.Rows(0).Cells(12).Value = "2,00"
         f.DataGridView1.Rows(1).Cells(12).Value = "1,00"
         f.DataGridView1.Rows(12).Cells(12).Value = "10,00"
@@ -50,7 +50,7 @@ Public Class Issue3GridTests
     ''' </summary>
     <Fact>
     Public Sub LoeschenSpalte_Basis_SetztAllesAufNull()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
 
         f.DataGridView1.CurrentCell = f.DataGridView1.Rows(3).Cells(11)
         f.FüllenToolStripMenuItem.PerformClick()
@@ -66,7 +66,7 @@ Public Class Issue3GridTests
     <InlineData(3, "450", "0,90", "0,90", "1,80", "450,00", "50,00")>
     <InlineData(4, "25", "0,45", "0,45", "0,90", "225,00", "25,00")>
     Public Sub PreisEingeben_RechnetDenBlockNachZeilenart(Zeile As Integer, Wert As String, PRA1 As String, PRA2 As String, EP As String, PP As String, Anteil As String)
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
 
         Tippen(f.DataGridView1, Zeile, 12, Wert)
 
@@ -77,7 +77,7 @@ Public Class Issue3GridTests
 
     <Fact>
     Public Sub GruppensummeAendern_SkaliertNurDieGruppe()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         Tippen(f.DataGridView1, 0, 12, "2")
         Tippen(f.DataGridView1, 12, 12, "10")
         Assert.Equal("180,00", f.DataGridView2.Rows(3).Cells(12).Value)
@@ -94,7 +94,7 @@ Public Class Issue3GridTests
     <InlineData(0, "Vergleich:  Pos Z Kurztext EH")>
     <InlineData(1, "Vergleich:  Kurztext EH")>
     Public Sub PositionenAngleichen_MarkiertGleicheUndGleichtPreiseAn(Menue As Integer, Vergleich As String)
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         For Each Spalte As Integer In {4, 5, 7, 9}
             f.DataGridView1.Rows(12).Cells(Spalte).Value = f.DataGridView1.Rows(0).Cells(Spalte).Value
         Next
@@ -118,7 +118,7 @@ Public Class Issue3GridTests
 
     <Fact>
     Public Sub PositionenMitPreisSperrenUndAufheben()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         Tippen(f.DataGridView1, 0, 12, "2")
 
         f.AllePosMitPreiseMarkierenUndSperrenToolStripMenuItem.PerformClick()
@@ -135,7 +135,7 @@ Public Class Issue3GridTests
 
     <Fact>
     Public Sub GleichePreise_FaerbtVariantenGleichDerBasis()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         f.DataGridView1.Rows(0).Cells(12).Value = "2,50"
         f.DataGridView1.Rows(4).Cells(12).Value = "100,00"
         Kalk001.My.Settings.AnzeigeNullwerte = False
@@ -153,7 +153,7 @@ Public Class Issue3GridTests
 
     <Fact>
     Public Sub AnzeigeMIN_FaerbtDieBilligsteVarianteGelb()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         Kalk001.My.Settings.AnzeigeMIN = True
 
         Tippen(f.DataGridView1, 0, 12, "3")
@@ -169,7 +169,7 @@ Public Class Issue3GridTests
     <InlineData(2, "Maximum", "4,00", "2,00", "6,00", "2.331,00")>
     <InlineData(3, "Mittelwert", "3,00", "1,50", "4,50", "1.748,25")>
     Public Sub Preisspiegel_KopiertMinMaxMittelInDieBasis(Knopf As Integer, Name As String, PRA1 As String, PRA2 As String, EP As String, Summe As String)
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         For Each Spalte As Integer In {12, 13}
             For z As Integer = 0 To 18 Step 6
                 f.DataGridView1.Rows(z).Cells(Spalte).Value = If(Spalte = 12, "2", "4")
@@ -193,7 +193,7 @@ Public Class Issue3GridTests
 
     <Fact>
     Public Sub Mittelwert_OhneVariantenpreiseSetztDieBasisAufNull()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
 
         f.BillistpreiseInBasisToolStripMenuItem.PerformClick()
         Dim f9 As Form9 = Kalk001.My.MyProject.Forms.Form9
@@ -206,7 +206,7 @@ Public Class Issue3GridTests
     ''' <summary>A Basis EP edited in the search grid writes the shares under its own block, which is the last one.</summary>
     <Fact>
     Public Sub Suchen_BasisEPSchreibtAnteileInDenEigenenBlock()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         Dim d As DruckPositionen = Kalk001.My.MyProject.Forms.DruckPositionen
         d.Show()
         d.TextBox1.Text = "Humus"
@@ -224,7 +224,7 @@ Public Class Issue3GridTests
 
     <Fact>
     Public Sub Suchen_ZeigtTrefferMitPreisen()
-        Dim f As Form1 = Issue3Tests.Laden("b2063_basis.DTN")
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
         Dim d As DruckPositionen = Kalk001.My.MyProject.Forms.DruckPositionen
         d.Show()
 

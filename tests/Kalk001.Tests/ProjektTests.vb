@@ -1,12 +1,12 @@
 Imports Kalk001
 
-Public Class Issue4Tests
+Public Class ProjektTests
 
     Private ReadOnly CP850 As Text.Encoding = Text.Encoding.GetEncoding(850)
 
     ''' <summary>A copy of a sample in a folder of its own, so saving leaves the samples alone.</summary>
     Private Function Kopie(Datei As String) As String
-        Dim Ziel As String = Path.Combine(Path.GetTempPath(), "Issue4_" & Guid.NewGuid().ToString("N"), Datei)
+        Dim Ziel As String = Path.Combine(Path.GetTempPath(), "Projekt_" & Guid.NewGuid().ToString("N"), Datei)
         Directory.CreateDirectory(Path.GetDirectoryName(Ziel))
         File.Copy(Probe(Datei), Ziel)
         Return Ziel

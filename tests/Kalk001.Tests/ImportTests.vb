@@ -1,6 +1,6 @@
 Imports Kalk001
 
-Public Class Issue3Tests
+Public Class ImportTests
 
     Friend Shared Function Laden(Datei As String) As Form1
         Dim f As Form1 = NeuesForm1()

@@ -1,6 +1,6 @@
 Imports Kalk001
 
-Public Class Issue5Tests
+Public Class AusgabeTests
 
     ''' <summary>Projekt > Neu: the file dialog is answered with the sample.</summary>
     Private Function Laden(Datei As String) As Form1

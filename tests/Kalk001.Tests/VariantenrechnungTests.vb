@@ -6,7 +6,7 @@ Imports Kalk001
 ''' (PRA1/PRA2 of its four positions: VA01 = column 12: 2,40/1,00, 8,50/3,20, 95,00/42,00, 18,00/22,00;
 ''' VA02 = column 13: 2,60/1,20, 9,00/3,00, 98,00/40,00, 20,00/21,00; VA03 = column 14: all 0).
 ''' </summary>
-Public Class Issue6Tests
+Public Class VariantenrechnungTests
 
     Private f As Form1
 
