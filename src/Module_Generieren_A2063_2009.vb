@@ -60,9 +60,13 @@ Module Module_Generieren_A2063_2009
         HIerarchieO = False
         Dim DokumentVergleich As New XDocument
 
-        ' XDocument.Load throws on a missing file or malformed XML before any grid cell is
-        ' touched.
-        DokumentVergleich = XDocument.Load(FileNameImport)
+        ' A file that is not well-formed XML clears the status label and imports nothing.
+        Try
+            DokumentVergleich = XDocument.Load(FileNameImport)
+        Catch ex As System.Xml.XmlException
+            Dialog_Main.Label159.Text = ""
+            Exit Sub
+        End Try
         ' The test is on the text, so a gliederung-hg element that exists but is empty does not
         ' count.
         If DokumentVergleich.Descendants("{http://www.oenorm.at/schema/A2063/2009-06-01}gliederung-hg").Value <> Nothing Then
@@ -152,8 +156,8 @@ Module Module_Generieren_A2063_2009
                                         End If
 
                                         ' Later matches override earlier ones. If none of the
-                                        ' three names occurs, W keeps the value from the previous
-                                        ' entry.
+                                        ' three names occurs, W stays empty.
+                                        W = ""
                                         For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                             If pzzv.Name.LocalName = "normalposition" Then W = ""
                                             If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -212,6 +216,7 @@ Module Module_Generieren_A2063_2009
                                             Z = ""
                                         End If
 
+                                        W = ""
                                         For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                             If pzzv.Name.LocalName = "normalposition" Then W = ""
                                             If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -269,6 +274,7 @@ Module Module_Generieren_A2063_2009
                                         Z = ""
                                     End If
 
+                                    W = ""
                                     For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                         If pzzv.Name.LocalName = "normalposition" Then W = ""
                                         If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -312,6 +318,7 @@ Module Module_Generieren_A2063_2009
                                         Z = ""
                                     End If
 
+                                    W = ""
                                     For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                         If pzzv.Name.LocalName = "normalposition" Then W = ""
                                         If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -367,6 +374,7 @@ Module Module_Generieren_A2063_2009
                                     Z = ""
                                 End If
 
+                                W = ""
                                 For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                     If pzzv.Name.LocalName = "normalposition" Then W = ""
                                     If pzzv.Name.LocalName = "wahlposition" Then W = "W"
@@ -410,6 +418,7 @@ Module Module_Generieren_A2063_2009
                                     Z = ""
                                 End If
 
+                                W = ""
                                 For Each pzzv In ungeteilteposition.Elements("{http://www.oenorm.at/schema/A2063/2009-06-01}pzzv").Descendants
                                     If pzzv.Name.LocalName = "normalposition" Then W = ""
                                     If pzzv.Name.LocalName = "wahlposition" Then W = "W"

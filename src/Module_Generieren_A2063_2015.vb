@@ -25,8 +25,7 @@ Module Module_Generieren_A2063_2015
 
         '*********** Test auf Gliederung ************************************************
         Form1.OpenFileDialog1.Title = "Bitte Datei im Format ÖNORM A2063 / 2015 auswählen:"
-        ' The "*.*" pattern lets any file through, and a non-XML file then fails at
-        ' XDocument.Load.
+        ' The "*.*" pattern lets any file through.
         Form1.OpenFileDialog1.Filter = "ÖNORM A2063 *.onlv, *.* |*.onlv; *.VD; *.*"
         If Form1.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             FileNameImport = Form1.OpenFileDialog1.FileName
@@ -42,9 +41,13 @@ Module Module_Generieren_A2063_2015
         Dialog_Main.Update()
 
         Gruppe_H = False : Gruppe_O = False
-        ' A malformed or unreadable file throws here. Nothing in this module catches it, and
-        ' Label159 keeps showing "Bitte warten...".
-        xdoc_Gliederung_A2063_2015 = XDocument.Load(FileNameImport)
+        ' A file that is not well-formed XML clears the status label and imports nothing.
+        Try
+            xdoc_Gliederung_A2063_2015 = XDocument.Load(FileNameImport)
+        Catch ex As System.Xml.XmlException
+            Dialog_Main.Label159.Text = ""
+            Exit Sub
+        End Try
 
         ' On a sequence of elements, Value is the text of the first match, or Nothing if there is
         ' none. Nothing equals an empty string here, so an hg element with no text counts as
@@ -162,10 +165,10 @@ Module Module_Generieren_A2063_2015
                                         End If
 
                                         '********************************pzzv**************************
+                                        W = ""
                                         For Each xtElementsW In xtElementsFP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                             ' The last of these markers found below pzzv decides.
-                                            ' Without a pzzv element, W is not reset and keeps the
-                                            ' previous position's value.
+                                            ' Without a pzzv element, W stays empty.
                                             If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                             If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
                                             If xtElementsW.Name.LocalName = "eventualposition" Then W = "E"
@@ -237,6 +240,7 @@ Module Module_Generieren_A2063_2015
                                             Z = ""
                                         End If
                                         '************************************pzzv**********************************
+                                        W = ""
                                         For Each xtElementsW In xtElementsUP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                             If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                             If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -325,6 +329,7 @@ Module Module_Generieren_A2063_2015
                                         Z = ""
                                     End If
                                     '********************************pzzv**************************
+                                    W = ""
                                     For Each xtElementsW In xtElementsFP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                         If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                         If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -381,6 +386,7 @@ Module Module_Generieren_A2063_2015
                                         Z = ""
                                     End If
                                     '************************************pzzv**********************************
+                                    W = ""
                                     For Each xtElementsW In xtElementsUP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                         If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                         If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -465,6 +471,7 @@ Module Module_Generieren_A2063_2015
                                     Z = ""
                                 End If
                                 '********************************pzzv**************************
+                                W = ""
                                 For Each xtElementsW In xtElementsFP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                     If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                     If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"
@@ -521,6 +528,7 @@ Module Module_Generieren_A2063_2015
                                     Z = ""
                                 End If
                                 '************************************pzzv**********************************
+                                W = ""
                                 For Each xtElementsW In xtElementsUP.Elements("{http://www.oenorm.at/schema/A2063/2015-07-15}pzzv").Descendants 'Xelement Reader
                                     If xtElementsW.Name.LocalName = "normalposition" Then W = ""
                                     If xtElementsW.Name.LocalName = "wahlposition" Then W = "W"

@@ -138,6 +138,7 @@ Module Module_Import_Basis_A2063_2015
         Dim Temp = My.Computer.FileSystem.SpecialDirectories.Temp
 
         LfdPosNr = 0
+        ZeilenXML = 0
 
         Form1.ToolStripProgressBar1.Value = Nothing
         Form1.ToolStripProgressBar1.Visible = True
@@ -177,6 +178,7 @@ Module Module_Import_Basis_A2063_2015
         ' The validating read happens in this loop. Schema messages reach ValidationCallBack while
         ' it runs, so the AB2063 check further down must stay after it. A file that is not
         ' well-formed XML throws from Read instead of reaching the callback.
+        Try
         Do While (reader.Read())
             ' Read also stops on end tags, and an end tag carries the same Name. A non-empty
             ' folgeposition or ungeteilteposition therefore counts twice. The count is only used
@@ -185,8 +187,11 @@ Module Module_Import_Basis_A2063_2015
             If reader.Name = "on:folgeposition" Then ZeilenXML += 1
             If reader.Name = "folgeposition" Then ZeilenXML += 1
             If reader.Name = "ungeteilteposition" Then ZeilenXML += 1
+            If reader.Name = "on:ungeteilteposition" Then ZeilenXML += 1
         Loop
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         Dim xDoc As New XDocument
 
@@ -455,8 +460,8 @@ Module Module_Import_Basis_A2063_2015
 
 
                                             ' The last matching element in document order decides.
-                                            ' If pzzv holds none of the three, W keeps the value
-                                            ' from the previous row.
+                                            ' If pzzv holds none of the three, W stays empty.
+                                            W = ""
                                             For Each element In OZeileElem.<pzzv>.Descendants
 
                                                 If element.Name.LocalName = "normalposition" Then W = ""
@@ -530,6 +535,7 @@ Module Module_Import_Basis_A2063_2015
                                             If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                            W = ""
                                             For Each element In OZeileElem.<pzzv>.Descendants
 
                                                 If element.Name.LocalName = "normalposition" Then W = ""
@@ -704,6 +710,7 @@ Module Module_Import_Basis_A2063_2015
                                         If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                        W = ""
                                         For Each element In OZeileElem.<pzzv>.Descendants
 
                                             If element.Name.LocalName = "normalposition" Then W = ""
@@ -766,6 +773,7 @@ Module Module_Import_Basis_A2063_2015
                                         If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                        W = ""
                                         For Each element In OZeileElem.<pzzv>.Descendants
 
                                             If element.Name.LocalName = "normalposition" Then W = ""
@@ -907,6 +915,7 @@ Module Module_Import_Basis_A2063_2015
                                     If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                    W = ""
                                     For Each element In OZeileElem.<pzzv>.Descendants
 
                                         If element.Name.LocalName = "normalposition" Then W = ""
@@ -969,6 +978,7 @@ Module Module_Import_Basis_A2063_2015
                                     If OZeileElem...<herkunftskennzeichen>.Value <> "" Then Z = OZeileElem...<herkunftskennzeichen>.Value Else Z = ""
 
 
+                                    W = ""
                                     For Each element In OZeileElem.<pzzv>.Descendants
 
                                         If element.Name.LocalName = "normalposition" Then W = ""

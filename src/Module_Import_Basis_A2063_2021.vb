@@ -1,7 +1,8 @@
 Module Module_Import_Basis_A2063_2021
     ''' <summary>
     ''' These fields live at module level, so they keep their values between positions, between
-    ''' calls to Lesen and between imports. The group loops rely on this: a position takes whatever
+    ''' calls to Lesen and, except HG, OG and ZeilenXML, between imports. The group loops rely on
+    ''' this: a position takes whatever
     ''' HG, OG, LG, ULG and GRundtextNR were last set to.
     ''' </summary>
     Dim LfdPosNr As Integer = 0
@@ -108,6 +109,7 @@ Module Module_Import_Basis_A2063_2021
         Dim TEMP_Ordner As String = My.Computer.FileSystem.SpecialDirectories.Temp
         ' The progress bar value is reset here because Lesen only ever increments it.
         LfdPosNr = 0
+        ZeilenXML = 0
         Form1.ToolStripProgressBar1.Value = 0
         Form1.ToolStripProgressBar1.Visible = True
         Form1.ToolStripStatusLabel12.Text = "Basis-Datei wird gelesen, bitte warten.."
@@ -133,22 +135,26 @@ Module Module_Import_Basis_A2063_2021
         ' so the whole file is read and every violation is collected. Malformed XML still throws
         ' XmlException from Read.
         AddHandler ValidierungsKriterien.ValidationEventHandler, AddressOf ValidationCallBack
-        Dim FehlerMeldung As Boolean = False
-        Dim FehlerMeldung1 As Boolean = False
+        Dim HGVorhanden As Boolean = False
+        Dim OGVorhanden As Boolean = False
         ' Validation happens only while this reader reads. The XDocument loads further down do not
         ' validate.
         Dim tempReader As System.Xml.XmlReader = System.Xml.XmlReader.Create(FileNameBasis, ValidierungsKriterien)
         ' Read visits end tags as well as start tags, and both carry the same Name. A non-empty
         ' element therefore adds 2 here: 50 folgeposition elements raise ZeilenXML by 100. Lesen
         ' adds 1 to the progress bar per written row, so the bar stays well below its maximum.
+        Try
         While tempReader.Read()
             ' Name includes the prefix. Only the prefix "on:" and the unprefixed form are counted;
             ' positions under any other prefix do not count.
             If tempReader.Name = "on:folgeposition" Then ZeilenXML += 1
             If tempReader.Name = "folgeposition" Then ZeilenXML += 1
             If tempReader.Name = "ungeteilteposition" Then ZeilenXML += 1
+            If tempReader.Name = "on:ungeteilteposition" Then ZeilenXML += 1
         End While
-        tempReader.Close()
+        Finally
+            tempReader.Close()
+        End Try
 
         ' A second full parse, used only to detect which grouping level the file uses.
         Dim xDoc123 As XDocument = New XDocument()
@@ -156,8 +162,8 @@ Module Module_Import_Basis_A2063_2021
         ' The axis Value returns the text of the first gliederung-hg, or Nothing if there is none.
         ' Comparing with Nothing treats Nothing as "", so an element that exists but is empty also
         ' leaves the flag False.
-        If xDoc123.Descendants(XName.Get("gliederung-hg", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then FehlerMeldung = True
-        If xDoc123.Descendants(XName.Get("gliederung-og", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then FehlerMeldung1 = True
+        If xDoc123.Descendants(XName.Get("gliederung-hg", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then HGVorhanden = True
+        If xDoc123.Descendants(XName.Get("gliederung-og", "http://www.oenorm.at/schema/A2063/2021-03-01")).Value <> Nothing Then OGVorhanden = True
 
         ' This check must come after the reader loop, because ValidationCallBack only runs during
         ' Read. Any schema error clears AB2063. If AB2063 is already empty before the import, the
@@ -170,9 +176,9 @@ Module Module_Import_Basis_A2063_2021
 
         ' HG takes priority over OG, and LG is the fallback when neither level has text. Lesen
         ' walks the tree from the level chosen here.
-        If FehlerMeldung = True Then
+        If HGVorhanden = True Then
             Lesen(FileNameBasis, "H")
-        ElseIf FehlerMeldung = False And FehlerMeldung1 = True Then
+        ElseIf HGVorhanden = False And OGVorhanden = True Then
             Lesen(FileNameBasis, "O")
         Else
             Lesen(FileNameBasis, "L")
@@ -360,8 +366,8 @@ Module Module_Import_Basis_A2063_2021
                                             End If
                                             ' Only descendants of a pzzv that is a direct child
                                             ' are checked. When several markers occur, the last
-                                            ' one wins. If none is found, W keeps the value of the
-                                            ' previous row.
+                                            ' one wins. If none is found, W stays empty.
+                                            W = ""
                                             For Each xzusatz In xFolgePos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                                 If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                                 If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -425,8 +431,8 @@ Module Module_Import_Basis_A2063_2021
                                                 Z = ""
                                             End If
 
-                                            ' The last marker found wins. Without one, W keeps the
-                                            ' value of the previous row.
+                                            ' The last marker found wins. Without one, W stays empty.
+                                            W = ""
                                             For Each xzusatz In xUnget.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                                 If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                                 If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -551,8 +557,8 @@ Module Module_Import_Basis_A2063_2021
                                         Else
                                             Z = ""
                                         End If
-                                        ' The last marker found wins. Without one, W keeps the
-                                        ' value of the previous row.
+                                        ' The last marker found wins. Without one, W stays empty.
+                                        W = ""
                                         For Each xzusatz In xFolgePos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                             If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                             If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -605,8 +611,8 @@ Module Module_Import_Basis_A2063_2021
                                             Z = ""
                                         End If
 
-                                        ' The last marker found wins. Without one, W keeps the
-                                        ' previous value.
+                                        ' The last marker found wins. Without one, W stays empty.
+                                        W = ""
                                         For Each xzusatz In xUnget.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                             If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                             If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -704,8 +710,8 @@ Module Module_Import_Basis_A2063_2021
                                     Else
                                         Z = ""
                                     End If
-                                    ' The last marker found wins. Without one, W keeps the value
-                                    ' of the previous row.
+                                    ' The last marker found wins. Without one, W stays empty.
+                                    W = ""
                                     For Each xzusatz In xFolgePos.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                         If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                         If xzusatz.Name.LocalName = "wahlposition" Then W = "W"
@@ -756,8 +762,8 @@ Module Module_Import_Basis_A2063_2021
                                         Z = ""
                                     End If
 
-                                    ' The last marker found wins. Without one, W keeps the
-                                    ' previous value.
+                                    ' The last marker found wins. Without one, W stays empty.
+                                    W = ""
                                     For Each xzusatz In xUnget.Elements(XName.Get("pzzv", "http://www.oenorm.at/schema/A2063/2021-03-01")).Descendants
                                         If xzusatz.Name.LocalName = "normalposition" Then W = ""
                                         If xzusatz.Name.LocalName = "wahlposition" Then W = "W"

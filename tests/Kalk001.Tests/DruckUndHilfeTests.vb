@@ -5,10 +5,10 @@ Imports Kalk001
 ''' Printing, help, update check and links, through the stand-ins of .ci/run and stubs/: the CUPS
 ''' PDF queue, the help viewer and xdg-open that record into STUB_LOG, and the FTP update server.
 ''' </summary>
-Public Class Issue8Tests
+Public Class DruckUndHilfeTests
 
     Private ReadOnly Stubs As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs"))
-    Private ReadOnly StubLog As String = Path.Combine(Path.GetTempPath(), "stubs_issue8.log")
+    Private ReadOnly StubLog As String = Path.Combine(Path.GetTempPath(), "stubs_tests.log")
 
     Private Function Projekt() As Form1
         Dim f As Form1 = NeuesForm1()
@@ -78,6 +78,27 @@ Public Class Issue8Tests
         Dim Gedruckt As String() = GedrucktePdfSeiten(Sub() f.ProjektDruckenToolStripMenuItem.PerformClick())
         Kalk001.My.MyProject.Forms.Form6 = Nothing
         Assert.Equal(Seiten, Gedruckt.Count(Function(t) t.Replace(" ", "").Contains("Seite:")))
+    End Sub
+
+    ''' <summary>Six positions fill a page, so a seventh is printed on a second position page.</summary>
+    <Fact>
+    Public Sub Projektdruck_SiebtePositionAufZweiterPositionsseite()
+        Dim f As Form1 = Projekt()
+        For Nr As Integer = 5 To 7
+            f.RowsDataGridView1(Nr, "01", "01", "02", "00000" & Nr, "", "", "Position " & Nr, "1", "m", "1,00", "0,00", "1,00", "1,00")
+        Next
+        Kalk001.My.MyProject.Forms.Form6 = Nothing
+        Dim F6 As Form6 = Kalk001.My.MyProject.Forms.Form6
+        Dim Vorschau As New PreviewPrintController
+        AddHandler F6.Shown, Sub()
+                                 F6.PrintPreviewDialog1.Document.PrintController = Vorschau
+                                 F6.DruckStart()
+                             End Sub
+        f.ProjektDruckenToolStripMenuItem.PerformClick()
+        Kalk001.My.MyProject.Forms.Form6 = Nothing
+
+        Dim Band As String() = Vorschau.GetPreviewPageInfo().Select(Function(s) CType(s.Image, Bitmap).GetPixel(200, 111).ToArgb.ToString("X")).ToArray()
+        Assert.Equal({Color.White, Color.Blue, Color.Blue, Color.Green}.Select(Function(c) c.ToArgb.ToString("X")), Band)
     End Sub
 
     <Fact>

@@ -1,12 +1,12 @@
 Imports Kalk001
 
-Public Class Issue4Tests
+Public Class ProjektTests
 
     Private ReadOnly CP850 As Text.Encoding = Text.Encoding.GetEncoding(850)
 
     ''' <summary>A copy of a sample in a folder of its own, so saving leaves the samples alone.</summary>
     Private Function Kopie(Datei As String) As String
-        Dim Ziel As String = Path.Combine(Path.GetTempPath(), "Issue4_" & Guid.NewGuid().ToString("N"), Datei)
+        Dim Ziel As String = Path.Combine(Path.GetTempPath(), "Projekt_" & Guid.NewGuid().ToString("N"), Datei)
         Directory.CreateDirectory(Path.GetDirectoryName(Ziel))
         File.Copy(Probe(Datei), Ziel)
         Return Ziel
@@ -41,6 +41,23 @@ Public Class Issue4Tests
         Assert.Equal(24, f.DataGridView1.Rows.Count)
         Assert.Equal({"Angebot Huber", "Angebot Maier", "Angebot Huber"}, {f.DataGridView1.Columns(12).Name, f.DataGridView1.Columns(13).Name, f.DataGridView3.Columns(12).Name})
         Assert.Equal({"2,40", "1,00", "2,60", "1,20", PRA1Pos2}, Zellen(f, 0, 12, 1, 12, 0, 13, 1, 13, 6, 12))
+    End Sub
+
+    ''' <summary>A normal position without pzzv after a Wahlposition is no Wahlposition.</summary>
+    <Theory>
+    <InlineData("a2063_2009_projekt.VD")>
+    <InlineData("a2063_2015_projekt.VD")>
+    <InlineData("a2063_2021_projekt.VD")>
+    Public Sub Projekt_oeffnen_PositionOhnePzzvNachWahlposition(Datei As String)
+        Dim Pfad As String = Kopie(Datei)
+        Dim Text As String = File.ReadAllText(Pfad)
+        Dim Marken = System.Text.RegularExpressions.Regex.Matches(Text, "<pzzv>\s*<normalposition/>\s*</pzzv>")
+        Text = Text.Remove(Marken(1).Index, Marken(1).Length)
+        File.WriteAllText(Pfad, Text.Remove(Marken(0).Index, Marken(0).Length).Insert(Marken(0).Index, "<pzzv><wahlposition/></pzzv>"))
+
+        Dim f As Form1 = Oeffnen(Pfad)
+
+        Assert.Equal({"W", ""}, Zellen(f, 0, 6, 6, 6))
     End Sub
 
     ''' <summary>
