@@ -2,8 +2,7 @@ Module Module_Import_Basis_A2063_2021
     ''' <summary>
     ''' These fields live at module level, so they keep their values between positions, between
     ''' calls to Lesen and, except HG, OG and ZeilenXML, between imports. The group loops rely on
-    ''' this: a position takes whatever
-    ''' HG, OG, LG, ULG and GRundtextNR were last set to.
+    ''' this: a position takes whatever HG, OG, LG, ULG and GRundtextNR were last set to.
     ''' </summary>
     Dim LfdPosNr As Integer = 0
     ''' <summary>
