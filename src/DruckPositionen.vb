@@ -653,17 +653,6 @@ Public Class DruckPositionen
         CellVal = CStr(DataGridView1.CurrentCell.Value)
     End Sub
 
-    ''' <summary>
-    ''' Mono's grid moves on with Return or Tab to a cell that it took before the edit ends, but
-    ''' CellEndEdit rebuilds the grid, so that cell is gone. There the edit is ended first, as a
-    ''' click on another cell does, and the key then moves in the rebuilt grid.
-    ''' </summary>
-    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso DataGridView1.IsCurrentCellInEditMode AndAlso
-          ((keyData And Keys.KeyCode) = Keys.Enter OrElse (keyData And Keys.KeyCode) = Keys.Tab) Then DataGridView1.EndEdit()
-        Return MyBase.ProcessCmdKey(msg, keyData)
-    End Function
-
     Private Sub DataGridView1_CellEndEdit(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
 
         If e.ColumnIndex < 11 Then Exit Sub
