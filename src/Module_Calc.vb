@@ -193,8 +193,8 @@ Module Module_Calc
                     PP = (FormatNumber(PP, 1, , , TriState.True))
                     ' The position price typed by the user is turned back into a unit price by
                     ' dividing by the quantity. Example: PP 1.000,0 with quantity 40 gives VA
-                    ' 25,00.
-                    VA = Double.Parse(PP / MengeAlt)
+                    ' 25,00. A quantity of 0 keeps the old unit price.
+                    If MengeAlt <> 0 Then VA = Double.Parse(PP / MengeAlt)
                     PercPP = FormatNumber(VA / LV * 100, 2, , , TriState.True)
 
                     PP = FormatNumber(PercPP * PP / 100, 1, , , TriState.True)

@@ -498,8 +498,7 @@ Module Module_Import_Basis_A2063_2009
 
                                                 ' In the O and L branches HG is never read from the
                                                 ' file, and in L neither is OG. They hold two spaces
-                                                ' here unless an earlier import in this run left a
-                                                ' value in the module-level field.
+                                                ' here, as each import clears them first.
                                                 If HG = Nothing Then
                                                     HG = "  "
                                                 End If

@@ -75,6 +75,17 @@ Public Class GridTests
         Assert.Equal(PP, f.DataGridView2.Rows(12).Cells(12).Value)
     End Sub
 
+    ''' <summary>A position price typed for quantity 0 keeps the unit price and adds nothing.</summary>
+    <Fact>
+    Public Sub PreisEingeben_PositionspreisBeiMengeNull()
+        Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
+        f.DataGridView1.Rows(0).Cells(8).Value = "0,00"
+
+        Tippen(f.DataGridView1, 3, 11, "450")
+
+        Assert.Equal({"2,50", "1,10", "3,60", "0,00"}, Block(f, 0, 11).Take(4))
+    End Sub
+
     <Fact>
     Public Sub GruppensummeAendern_SkaliertNurDieGruppe()
         Dim f As Form1 = ImportTests.Laden("b2063_basis.DTN")
